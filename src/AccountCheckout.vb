@@ -1,0 +1,76 @@
+Imports System.ComponentModel
+Imports System.Resources
+
+Public Class AccountCheckout
+    Public username As String = ""
+    Public password As String = ""
+    
+    Dim path As String = ""
+
+    Public Sub New()
+        'Gestion du culturel
+        Dim savedLanguage As String
+        Dim LoginFactory As New Utils()
+        savedLanguage = LoginFactory.ReadLanguage()
+
+        If savedLanguage = "" Then
+
+            System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-US")
+            InitializeComponent()
+        Else
+
+            Select Case savedLanguage
+
+                Case "fr"
+                    System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("fr-Fr")
+                Case "en"
+                    System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-US")
+            End Select
+            InitializeComponent()
+        End If
+    End Sub
+
+    Private Sub AccountCheckout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblUsername.Text = username
+        lblPass.Text = password
+        SaveFileDialog1.FileName = "Lorlevo_Recovery_" + username + ".drak"
+        SaveFileDialog1.DefaultExt = ".drak"
+        SaveFileDialog1.Filter = "Fichiers Lorlevo (*.drak)|*.drak|Tous les fichiers (*.*)|*.*"
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+        My.Forms.Main.StartLorlevoLaunchThread()
+    End Sub
+
+    Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
+
+    End Sub
+
+    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        SaveFileDialog1.ShowDialog()
+    End Sub
+
+    Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
+        path = SaveFileDialog1.FileName
+        If Not path = "" Then
+            Dim recov As New RecoveryHelper
+            recov.CreateDrakFile(path)
+            MsgBox("Successfully saved !")
+        Else
+            MsgBox("You have to specify a valid place")
+        End If
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Me.Close()
+    End Sub
+End Class

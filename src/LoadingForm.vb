@@ -1,0 +1,3 @@
+Public Class LoadingForm
+
+End Class

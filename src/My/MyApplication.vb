@@ -1,0 +1,52 @@
+Namespace My
+Partial Friend Class MyApplication
+
+    <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+    Public Sub New()
+        MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+        ' A second launch hands control to this running instance instead of starting another, so
+        ' only one client manages the tunnel processes.
+        Me.IsSingleInstance = True
+        Me.EnableVisualStyles = True
+        Me.SaveMySettingsOnExit = True
+        ' Closing Main ends the application and raises Shutdown, which stops the tunnel processes.
+        Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+    End Sub
+
+    <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
+    Protected Overrides Sub OnCreateMainForm()
+        Me.MainForm = My.Forms.Main
+    End Sub
+
+    Private Sub MyApplication_NetworkAvailabilityChanged(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.Devices.NetworkAvailableEventArgs) Handles Me.NetworkAvailabilityChanged
+
+    End Sub
+
+    ' This section handle the kill of openvpn process when the GUI crash
+
+    Private Sub KillOpenVPN()
+        Dim OVpnProc() As Process
+        OVpnProc = Process.GetProcesses
+        Dim intLoopVar As Integer
+        For intLoopVar = 0 To UBound(OVpnProc)
+            ' Names are compared upper-cased, so case is ignored; every process with either name
+            ' is stopped.
+            If OVpnProc(intLoopVar).ProcessName.ToUpper = "OPENVPN-GUI" Or _
+               OVpnProc(intLoopVar).ProcessName.ToUpper = "OPENVPN" Then
+                OVpnProc(intLoopVar).Kill()
+            End If
+        Next
+
+    End Sub
+
+    Private Sub MyApplication_Shutdown(ByVal sender As Object, ByVal e As System.EventArgs) _
+        Handles Me.Shutdown
+        KillOpenVPN()
+    End Sub
+    Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
+        ' The processes are stopped before the message box, so no tunnel stays up while it waits.
+        KillOpenVPN()
+        MsgBox("Lorlevo Crashed and will be Stopped")
+    End Sub
+End Class
+End Namespace
