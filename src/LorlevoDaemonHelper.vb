@@ -453,7 +453,7 @@ Public Class LorlevoDaemonHelper
         Return res
     End Function
 
-    Public Function requete(ByRef reponses() As String, ByVal code_op As Byte, ByVal params() As String) As Boolean
+    Public Function requete(ByRef reponses() As String, ByVal code_op As Byte, ByVal ParamArray params() As String) As Boolean
         Dim req() As Byte
 
         req = composer_requete(code_op, params)
