@@ -30,6 +30,43 @@ Public Class AccountCheckout
         End If
     End Sub
 
+    ''' <summary>
+    ''' The steps that CreateTrial and CreatePaid share once their own field rules passed: the
+    ''' confirmation, the client's right to create, the name check and the creation. On success
+    ''' the creating form closes, the new user is logged in and this window shows the account.
+    ''' </summary>
+    Public Shared Sub CreateAndCheckout(ByVal creator As Form, ByVal user As String, ByVal pass As String, ByVal passVerif As String, ByVal lblFeedback As Label, ByVal errorPicture As PictureBox)
+        Dim LocRM As New ResourceManager("Lorlevo.WinFormStrings", GetType(Main).Assembly)
+        Dim MyAccountHelper As New AccountHelper
+        errorPicture.Visible = True
+        If pass <> passVerif Then
+            lblFeedback.Text = LocRM.GetString("strWrongPassValid")
+        ElseIf New ClientHelper().AllowedToCreateAccount() = False Then
+            lblFeedback.Text = LocRM.GetString("strNotAllowedToCreateAcc")
+        Else
+            errorPicture.Visible = False
+            lblFeedback.Text = LocRM.GetString("strCheckingUsername")
+            lblFeedback.Refresh()
+            If MyAccountHelper.CheckUsername(user) = "no" Then
+                lblFeedback.Text = LocRM.GetString("strUsernameNotAvailable")
+                errorPicture.Visible = True
+                Return
+            End If
+            lblFeedback.Text = LocRM.GetString("strCreatingAccount")
+            lblFeedback.Refresh()
+            If MyAccountHelper.CreateAccount(user, pass) = "yes" Then
+                creator.Close()
+                My.Forms.Main.StartAuthentication(user, pass)
+                My.Forms.AccountCheckout.username = user
+                My.Forms.AccountCheckout.password = pass
+                My.Forms.AccountCheckout.Show()
+            Else
+                lblFeedback.Text = LocRM.GetString("strAccountFailed")
+                errorPicture.Visible = True
+            End If
+        End If
+    End Sub
+
     Private Sub AccountCheckout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblUsername.Text = username
         lblPass.Text = password

@@ -58,4 +58,11 @@ Public Class CreatePaid
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()
     End Sub
+
+    Private Sub btnCreateacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreateacc.Click
+        ' Both rules run, so both fields show their hint at once; nothing is sent while one fails.
+        If ValidateTxt(txtUsername) And ValidatePass(txtPass) Then
+            AccountCheckout.CreateAndCheckout(Me, txtUsername.Text, txtPass.Text, txtPassVerif.Text, lblFeedback, PictureBox3)
+        End If
+    End Sub
 End Class

@@ -40,6 +40,8 @@ Partial Class Main
         Me.GlobalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProxyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OuvrirChatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RecoveryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AboutLorlevoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -67,7 +69,7 @@ Partial Class Main
         resources.ApplyResources(Me.ContextMenuStrip1, "ContextMenuStrip1")
         Me.ContextMenuStrip1.BackgroundImage = Nothing
         Me.ContextMenuStrip1.Font = Nothing
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LorlevoToolStripMenuItem, Me.ToolStripSeparator3, Me.ValToolStripMenuItem, Me.ToolStripSeparator2, Me.ControlPanelToolStripMenuItem, Me.BrowserToolStripMenuItem, Me.OuvrirChatToolStripMenuItem, Me.MiseÀJourToolStripMenuItem, Me.DémarrerToolStripMenuItem, Me.ToolStripSeparator1, Me.LogoutToolStripMenuItem, Me.QuitterToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LorlevoToolStripMenuItem, Me.ToolStripSeparator3, Me.ValToolStripMenuItem, Me.ToolStripSeparator2, Me.ControlPanelToolStripMenuItem, Me.BrowserToolStripMenuItem, Me.OuvrirChatToolStripMenuItem, Me.MiseÀJourToolStripMenuItem, Me.DémarrerToolStripMenuItem, Me.ToolStripSeparator1, Me.GlobalToolStripMenuItem, Me.ProxyToolStripMenuItem, Me.RecoveryToolStripMenuItem, Me.AboutLorlevoToolStripMenuItem, Me.LogoutToolStripMenuItem, Me.QuitterToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         '
         'ToolStripSeparator3
@@ -185,6 +187,16 @@ Partial Class Main
         Me.OuvrirChatToolStripMenuItem.Name = "OuvrirChatToolStripMenuItem"
         Me.OuvrirChatToolStripMenuItem.ShortcutKeyDisplayString = Nothing
         '
+        'RecoveryToolStripMenuItem
+        '
+        resources.ApplyResources(Me.RecoveryToolStripMenuItem, "RecoveryToolStripMenuItem")
+        Me.RecoveryToolStripMenuItem.Name = "RecoveryToolStripMenuItem"
+        '
+        'AboutLorlevoToolStripMenuItem
+        '
+        resources.ApplyResources(Me.AboutLorlevoToolStripMenuItem, "AboutLorlevoToolStripMenuItem")
+        Me.AboutLorlevoToolStripMenuItem.Name = "AboutLorlevoToolStripMenuItem"
+        '
         'Main
         '
         Me.AccessibleDescription = Nothing
@@ -218,5 +230,7 @@ Partial Class Main
     Friend WithEvents ControlPanelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BrowserToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OuvrirChatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RecoveryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutLorlevoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -87,6 +87,8 @@ Public Class Main
     End Sub
     Private Sub StartLorlevoCheckVersion()
         Try
+            CheckThread = New Threading.Thread(AddressOf CheckVersion)
+            CheckThread.Start()
         Catch ex As Exception
         End Try
     End Sub
@@ -892,7 +894,7 @@ Public Class Main
 
     End Sub
 
-    Private Sub AboutLorlevoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AboutLorlevoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutLorlevoToolStripMenuItem.Click
         If ServerVersion = "NODATA" Then
             AboutForm.ServerVersion = LocRM.GetString("strUnableGetVersion")
         Else
@@ -919,11 +921,11 @@ Public Class Main
         ControlPanel.Show()
     End Sub
 
-    Private Sub GeneralToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GeneralToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GlobalToolStripMenuItem.Click
         Settings.Show()
     End Sub
 
-    Private Sub ProxyToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ProxyToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ProxyToolStripMenuItem.Click
         ProxyDialog.Show()
     End Sub
 
@@ -941,7 +943,7 @@ Public Class Main
         LorlevoToolStripMenuItem.Text = "Lorlevo"
     End Sub
 
-    Private Sub RecoveryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RecoveryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RecoveryToolStripMenuItem.Click
         If IsAccountSync Then
             RecoverySave.Show()
         Else

@@ -1,0 +1,17 @@
+''' <summary>
+''' With no daemon listening, the helpers answer their failure values at once instead of hanging.
+''' </summary>
+<Collection("client")>
+Public Class NoDaemonTests
+
+    <Fact>
+    Public Sub HelpersAnswerNoDataWhenTheDaemonIsNotRunning()
+        ResetSettings("draklanguage en")
+        Dim clock = Diagnostics.Stopwatch.StartNew()
+        Assert.Equal("NODATA", New ClientHelper().GetClientStatus())
+        Assert.False(New AccountHelper().LoginAccount("someone", "secret1"))
+        Assert.Equal("NODATA", New RecoveryHelper().RecoveryUsername("1001"))
+        Assert.Equal(0, New DrakkardManager().getNodeArray().Count)
+        Assert.InRange(clock.ElapsedMilliseconds, 0, 5000)
+    End Sub
+End Class

@@ -1,0 +1,35 @@
+<Collection("client")>
+Public Class SettingsTests
+
+    <Fact>
+    Public Sub LanguageIsStoredEncodedAndReadBack()
+        ResetSettings()
+        Dim u As New Utils
+        u.SaveLanguage("fr")
+        Assert.Equal("fr", u.ReadLanguage())
+        Dim stored = File.ReadAllLines(ConfFile)
+        Assert.DoesNotContain("draklanguage", String.Join("", stored))
+        Assert.Equal({"draklanguage fr"}, stored.Select(Function(l) u.Crypt(l)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ProxyModesAndAddressRoundTrip()
+        ResetSettings("draklanguage en")
+        Dim u As New Utils
+        ' An empty setting reads as mode 1 and is then stored.
+        Assert.Equal(1, u.ReadLorlevoClientConf())
+        u.SaveLorlevoClientProxyConf(2)
+        Assert.Equal(2, u.ReadLorlevoClientConf())
+        u.SaveProxy("proxy.local", "8080", False)
+        u.SaveLorlevoClientProxyConf(3)
+        Assert.Equal(3, u.ReadLorlevoClientConf())
+        Dim p = u.ReadProxyConfProxy()
+        Assert.Equal("proxy.local", p.ProxyAdress)
+        Assert.Equal("8080", p.ProxyPort)
+        Assert.Equal(8080, p.ProxyPortInt)
+        Assert.False(p.NeedAuth)
+        ' The other settings stay.
+        Assert.Equal("en", u.ReadLanguage())
+    End Sub
+
+End Class
