@@ -175,7 +175,6 @@ Partial Class ControlPanel
         Me.TabPage1.Controls.Add(Me.Label7)
         Me.TabPage1.Controls.Add(Me.GroupBox3)
         Me.TabPage1.Controls.Add(Me.Network)
-        Me.TabPage1.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage1.UseVisualStyleBackColor = True
@@ -364,7 +363,6 @@ Partial Class ControlPanel
         Me.TabPage6.Controls.Add(Me.buyBtn)
         Me.TabPage6.Controls.Add(Me.Label10)
         Me.TabPage6.Controls.Add(Me.Label9)
-        Me.TabPage6.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage6.Name = "TabPage6"
         Me.TabPage6.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage6.UseVisualStyleBackColor = True
@@ -444,7 +442,6 @@ Partial Class ControlPanel
         Me.TabPage2.Controls.Add(Me.GroupBox1)
         Me.TabPage2.Controls.Add(Me.btnCancel)
         Me.TabPage2.Controls.Add(Me.btnSaveSettings)
-        Me.TabPage2.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage2.UseVisualStyleBackColor = True
@@ -598,7 +595,6 @@ Partial Class ControlPanel
         Me.TabPage3.Controls.Add(Me.PictureBox10)
         Me.TabPage3.Controls.Add(Me.GroupBox5)
         Me.TabPage3.Controls.Add(Me.GroupBox4)
-        Me.TabPage3.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage3.UseVisualStyleBackColor = True
@@ -697,7 +693,6 @@ Partial Class ControlPanel
         resources.ApplyResources(Me.TabPage4, "TabPage4")
         Me.TabPage4.Controls.Add(Me.GroupBox6)
         Me.TabPage4.Controls.Add(Me.btnSend)
-        Me.TabPage4.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage4.Name = "TabPage4"
         Me.TabPage4.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage4.UseVisualStyleBackColor = True
@@ -751,7 +746,6 @@ Partial Class ControlPanel
         '
         resources.ApplyResources(Me.TabPage7, "TabPage7")
         Me.TabPage7.Controls.Add(Me.GroupBox7)
-        Me.TabPage7.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage7.Name = "TabPage7"
         Me.TabPage7.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage7.UseVisualStyleBackColor = True
@@ -823,7 +817,6 @@ Partial Class ControlPanel
         Me.TabPage5.Controls.Add(Me.LblServerVersion)
         Me.TabPage5.Controls.Add(Me.lblCurrentVersion)
         Me.TabPage5.Controls.Add(Me.Panel1)
-        Me.TabPage5.ImageKey = My.Resources.WinFormStrings.h
         Me.TabPage5.Name = "TabPage5"
         Me.TabPage5.ToolTipText = My.Resources.WinFormStrings.h
         Me.TabPage5.UseVisualStyleBackColor = True
