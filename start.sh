@@ -8,7 +8,7 @@ cd "$(dirname "$0")"
 dotnet build src -nologo -v q
 dotnet build stubs/daemon -nologo -v q
 out=$PWD/src/bin/Debug/net48
-bash stubs/setup.sh "$out"
+stubs=$(bash stubs/setup.sh "$out")
 ns=lorlevo
 bash stubs/netns.sh $ns
 data=${LORLEVO_DAEMON_DATA:-$PWD/stubs/daemon/data}
@@ -22,5 +22,5 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 trap 'kill $daemon; ip netns del $ns' EXIT
 cd "$out"
-PATH="$PWD/stubs/bin:$PATH" MONO_IOMAP=all ip netns exec $ns mono Lorlevo.exe
+PATH="$stubs:$PATH" MONO_IOMAP=all LORLEVO_STUB_LOG_DIR="$out/DATA" ip netns exec $ns mono Lorlevo.exe
 while ip netns pids $ns | xargs -r ps -o args= -p | grep -q Lorlevo.exe; do sleep 1; done

@@ -5,10 +5,10 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/Lorlevo.Tests -nologo -v q
 out=$PWD/tests/Lorlevo.Tests/bin/Debug/net48
-bash stubs/setup.sh "$out"
+stubs=$(bash stubs/setup.sh "$out")
 ns=lorlevo-tests
 bash stubs/netns.sh $ns
 trap 'ip netns del $ns' EXIT
 cd "$out"
-PATH="$out/stubs/bin:$PATH" MONO_IOMAP=all ip netns exec $ns \
-  xvfb-run -a mono xunit.console.exe Lorlevo.Tests.dll -parallel none
+PATH="$stubs:$PATH" MONO_IOMAP=all LORLEVO_STUB_LOG_DIR="$out/DATA" ip netns exec $ns \
+  xvfb-run -a mono xunit.console.exe Lorlevo.Tests.dll -parallel none -noappdomain

@@ -2,6 +2,31 @@
 Public Class SettingsTests
 
     <Fact>
+    Public Sub FirstStartShowsTheTrayIconAndTheLanguageWindow()
+        ResetSettings()
+        Dim main As New Main()
+        main.Main_Load()
+        Dim tray = Field(main, "MyNotifyIcon")
+        Assert.True(tray.Visible)
+        Assert.Same(Field(main, "ContextMenuStrip1"), tray.ContextMenuStrip)
+        Dim chooser = DefaultForm("SelectDefaultLang")
+        Assert.True(chooser.Visible)
+        chooser.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ChosenLanguageGivesTheControlPanelAndTrayMenuItsTexts()
+        ResetSettings("draklanguage fr")
+        Dim main As New Main()
+        main.Main_Load()
+        Assert.Equal("Panneau de contrôle", Field(main, "ControlPanelToolStripMenuItem").Text)
+        Dim panel = DefaultForm("ControlPanel")
+        Assert.True(panel.Visible)
+        Assert.Equal("Lorlevo - Panneau de contrôle", panel.Text)
+        panel.Close()
+    End Sub
+
+    <Fact>
     Public Sub LanguageIsStoredEncodedAndReadBack()
         ResetSettings()
         Dim u As New Utils
