@@ -8,7 +8,7 @@ out=$PWD/tests/Lorlevo.Tests/bin/Debug/net48
 stubs=$(bash stubs/setup.sh "$out")
 ns=lorlevo-tests
 bash stubs/netns.sh $ns
-trap 'ip netns del $ns' EXIT
+trap 'ip netns pids $ns | xargs -r kill -9; ip netns del $ns' EXIT
 cd "$out"
 PATH="$stubs:$PATH" MONO_IOMAP=all LORLEVO_STUB_LOG_DIR="$out/DATA" ip netns exec $ns \
   xvfb-run -a mono xunit.console.exe Lorlevo.Tests.dll -parallel none -noappdomain

@@ -1,0 +1,104 @@
+''' <summary>
+''' The OpenVPN profile, the TAP adapter check, and connect, disconnect and the connection monitor
+''' through Main, with the stand-ins of stubs/ for WMI, the TAP installer, OpenVPN and the browser.
+''' </summary>
+<Collection("daemon")>
+Public Class ConnectionTests
+    Private ReadOnly Profile As String = Path.Combine(BinDir, "drakconnec.ovpn")
+
+    Public Sub New(ByVal fixture As DaemonFixture)
+        ResetSettings("draklanguage en")
+    End Sub
+
+    Private Shared Function Has108Address() As Boolean
+        Return Net.Dns.GetHostAddresses(Net.Dns.GetHostName()).Any(Function(a) a.ToString().Contains("10.8"))
+    End Function
+
+    Private Shared Function Log(ByVal name As String) As String
+        Dim file = Path.Combine(Windows.Forms.Application.StartupPath, "DATA", name)
+        Return If(IO.File.Exists(file), IO.File.ReadAllText(file), "")
+    End Function
+
+    Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer)
+        Dim clock = Diagnostics.Stopwatch.StartNew()
+        While Not condition() AndAlso clock.Elapsed.TotalSeconds < seconds
+            Threading.Thread.Sleep(200)
+        End While
+    End Sub
+
+    ''' <summary>A new account, logged in through Main as the tray does it.</summary>
+    Private Function LoggedInMain() As Main
+        Dim user = NewUser()
+        Assert.Equal("yes", New AccountHelper().CreateAccount(user, "secret1"))
+        Dim main = DirectCast(DefaultForm("Main"), Main)
+        main.StartAuthentication(user, "secret1")
+        Return main
+    End Function
+
+    <Fact>
+    Public Sub ProfileNamesTheNodeTheAccountsCertificatesAndTheProxyOnlyInModeThree()
+        Dim user = NewUser()
+        Dim accounts As New AccountHelper
+        Assert.Equal("yes", accounts.CreateAccount(user, "secret1"))
+        Dim drakkid = accounts.GetAccountStatus(user).DrakkardId
+        Dim nodes As New NodeHelper
+
+        Dim node = nodes.GetParamStringForNode("")
+        Dim lines = File.ReadAllLines(Profile)
+        Assert.Contains("proto udp", lines)
+        Assert.Contains("cert ./Drakkards/" & node & "/Drk_" & drakkid & "_" & node & ".crt", lines)
+        Assert.Contains("key ./Drakkards/" & node & "/Drk_" & drakkid & "_" & node & ".key", lines)
+        Assert.DoesNotContain(lines, Function(l) l.StartsWith("http-proxy"))
+
+        Dim u As New Utils
+        u.SaveProxy("proxy.local", "3128", False)
+        u.SaveLorlevoClientProxyConf(3)
+        node = nodes.GetParamStringForNode("")
+        lines = File.ReadAllLines(Profile)
+        Assert.Contains("proto tcp", lines)
+        Assert.Contains("http-proxy proxy.local 3128", lines)
+        Assert.Contains("ca ./Drakkards/" & node & "/ca.crt", lines)
+    End Sub
+
+    <Fact>
+    Public Sub TapAdapterIsSeenOnlyOnceInstalled()
+        Process.Start("ip", "link delete tap0901").WaitForExit()
+        Dim u As New Utils
+        Assert.False(u.wmiNetAdapterInfo())
+        Process.Start(New ProcessStartInfo("tapinstall.exe", "install ""OemWin2k.inf"" tap0901")).WaitForExit()
+        Assert.True(u.wmiNetAdapterInfo())
+    End Sub
+
+    <Fact>
+    Public Sub StartConnectsAndStopDisconnects()
+        Dim main = LoggedInMain()
+        main.demarrerSUB()
+        WaitFor(Function() main.MonitorThread.IsAlive, 60)
+        Assert.True(main.MonitorThread.IsAlive)
+        Assert.True(Has108Address())
+        Assert.Equal(Text("strNewConnectedToDrakNet") & "fr1", Field(main, "MyNotifyIcon").BalloonTipText)
+        Assert.NotEmpty(Process.GetProcessesByName("openvpn"))
+        Assert.NotEmpty(Process.GetProcessesByName("iceweasel"))
+        main.LaunchThread.Join()
+        Assert.False(File.Exists(Profile))
+
+        main.demarrerSUB()
+        Assert.Empty(Process.GetProcessesByName("openvpn"))
+        WaitFor(Function() Not Has108Address(), 5)
+        Assert.False(Has108Address())
+        Assert.Contains("lorlevolost.html", Log("browser.log"))
+    End Sub
+
+    <Fact>
+    Public Sub MonitorReportsATunnelThatDroppedByItself()
+        Dim main = LoggedInMain()
+        main.StartLorlevoLaunchThread()
+        WaitFor(Function() main.MonitorThread.IsAlive, 60)
+        Assert.True(main.MonitorThread.IsAlive)
+        For Each openvpn In Process.GetProcessesByName("openvpn")
+            openvpn.Kill()
+        Next
+        Assert.True(main.MonitorThread.Join(40000))
+        Assert.Equal(Text("strConnectionLost"), Field(main, "MyNotifyIcon").BalloonTipText)
+    End Sub
+End Class
