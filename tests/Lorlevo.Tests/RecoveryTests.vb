@@ -33,4 +33,56 @@ Public Class RecoveryTests
         Assert.Equal("NODATA", rec.RecoveryUsername("999999"))
         Assert.Equal("0", rec.UpdatePassword(NewUser(), "newpass1"))
     End Sub
+
+    <Fact>
+    Public Sub RecoveryWindowLeadsToANewPasswordThatLogsIn()
+        Dim user = NewUser()
+        Dim accounts As New AccountHelper
+        Assert.Equal("yes", accounts.CreateAccount(user, "secret1"))
+        accounts.GetAccountStatus(user)
+        Dim file = Path.Combine(Path.GetTempPath(), user & ".drak")
+        Call New RecoveryHelper().CreateDrakFile(file)
+        ResetSettings("draklanguage en")
+
+        Handle(DefaultForm("Main", True), "RecoveryToolStripMenuItem_Click")
+        Dim recovery = DefaultForm("Recovery")
+        Assert.True(recovery.Visible)
+        Field(recovery, "OpenFileDialog1").FileName = file
+        Handle(recovery, "btnSend_Click")
+        Dim newPass = DefaultForm("Recovery_NewPass")
+        Assert.True(newPass.Visible)
+        Assert.Equal(user, newPass.username)
+
+        Field(newPass, "txtPass").Text = "newpass1"
+        Field(newPass, "txtPassVerif").Text = "newpass1"
+        Assert.Equal({Text("strPassOk")}, AnswerMessageBoxes(Sub() Handle(newPass, "btnValid_Click")))
+        Assert.True(accounts.LoginAccount(user, "newpass1"))
+    End Sub
+
+    <Fact>
+    Public Sub NewPasswordWindowRefusesShortDifferingAndUnknown()
+        Dim newPass = New Recovery_NewPass()
+        newPass.username = NewUser()
+        newPass.Show()
+        Dim answers = AnswerMessageBoxes(
+            Sub()
+                For Each pair In {({"secre", "secre"}), ({"secret1", "secret2"}), ({"secret1", "secret1"})}
+                    Field(newPass, "txtPass").Text = pair(0)
+                    Field(newPass, "txtPassVerif").Text = pair(1)
+                    Handle(newPass, "btnValid_Click")
+                Next
+            End Sub)
+        Assert.Equal({Text("strPassRequires"), Text("strWrongPassValid"), Text("strWrongPassError")}, answers)
+        newPass.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RecoveryWindowRefusesAFileThatIsNoRecoveryFile()
+        Dim file = Path.Combine(Path.GetTempPath(), "foreign.drak")
+        IO.File.WriteAllText(file, "no recovery here")
+        Dim recovery = New Recovery()
+        recovery.Show()
+        Field(recovery, "OpenFileDialog1").FileName = file
+        Assert.Equal({Text("strUnableToRecovery")}, AnswerMessageBoxes(Sub() Handle(recovery, "btnSend_Click")))
+    End Sub
 End Class

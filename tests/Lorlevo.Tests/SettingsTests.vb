@@ -4,7 +4,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub FirstStartShowsTheTrayIconAndTheLanguageWindow()
         ResetSettings()
-        Dim main As New Main()
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.Main_Load()
         Dim tray = Field(main, "MyNotifyIcon")
         Assert.True(tray.Visible)
@@ -17,7 +17,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub ChosenLanguageGivesTheControlPanelAndTrayMenuItsTexts()
         ResetSettings("draklanguage fr")
-        Dim main As New Main()
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.Main_Load()
         Assert.Equal("Panneau de contrôle", Field(main, "ControlPanelToolStripMenuItem").Text)
         Dim panel = DefaultForm("ControlPanel")

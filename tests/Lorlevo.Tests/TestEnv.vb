@@ -1,5 +1,7 @@
 Imports System.Reflection
 
+<Assembly: DisposeForms>
+
 ''' <summary>
 ''' What the tests share: the client's settings file beside the test run, and the forms' own
 ''' controls and handlers, which the program keeps Friend or Private.
@@ -23,13 +25,46 @@ Public Module TestEnv
     End Function
 
     ''' <summary>Raises a form's event handler as the control would, with no sender.</summary>
-    Public Sub Handle(ByVal target As Object, ByVal handler As String)
-        target.GetType().GetMethod(handler, Members).Invoke(target, New Object() {Nothing, EventArgs.Empty})
+    Public Sub Handle(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        target.GetType().GetMethod(handler, Members).Invoke(target, New Object() {Nothing, If(e, EventArgs.Empty)})
     End Sub
 
-    ''' <summary>The program's default instance of a form (My.Forms) for this thread.</summary>
-    Public Function DefaultForm(ByVal name As String) As Object
-        Dim forms = GetType(Utils).Assembly.GetType("Lorlevo.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    ''' <summary>
+    ''' Runs an action and clicks OK on each message box it shows, as a user would; returns their
+    ''' texts.
+    ''' </summary>
+    Public Function AnswerMessageBoxes(ByVal action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim done As Boolean = False
+        Dim answerer As New Threading.Thread(
+            Sub()
+                While Not done
+                    For Each box In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
+                        texts.Add(CStr(Field(box, "msgbox_text")))
+                        box.Invoke(Sub() box.Close())
+                    Next
+                    Threading.Thread.Sleep(100)
+                End While
+            End Sub)
+        answerer.Start()
+        Try
+            action()
+        Finally
+            done = True
+            answerer.Join()
+        End Try
+        Return texts
+    End Function
+
+    ''' <summary>The program's default form instances (My.Forms) of this thread.</summary>
+    Public Function MyForms() As Object
+        Return GetType(Utils).Assembly.GetType("Lorlevo.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+    End Function
+
+    ''' <summary>The program's default instance of a form for this thread; with fresh, a new one.</summary>
+    Public Function DefaultForm(ByVal name As String, Optional ByVal fresh As Boolean = False) As Object
+        Dim forms = MyForms()
+        If fresh AndAlso Field(forms, "m_" & name) IsNot Nothing Then forms.GetType().GetProperty(name).SetValue(forms, Nothing)
         Return forms.GetType().GetProperty(name).GetValue(forms)
     End Function
 
@@ -43,6 +78,25 @@ Public Module TestEnv
         Return "u" & Guid.NewGuid().ToString("N").Substring(0, 10)
     End Function
 End Module
+
+''' <summary>
+''' Disposes after each test the default forms that its thread made, so that no tray icon
+''' outlives its test: one left to the finalizer at exit makes Mono's WinForms fail.
+''' </summary>
+Public Class DisposeFormsAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+    Private Forms As Object
+
+    Public Overrides Sub Before(ByVal methodUnderTest As MethodInfo)
+        Forms = MyForms()
+    End Sub
+
+    Public Overrides Sub After(ByVal methodUnderTest As MethodInfo)
+        For Each form In Forms.GetType().GetProperties().Where(Function(p) Field(Forms, "m_" & p.Name) IsNot Nothing)
+            form.SetValue(Forms, Nothing)
+        Next
+    End Sub
+End Class
 
 ''' <summary>
 ''' The daemon stand-in, started from the test output folder on a fresh data folder for the tests
