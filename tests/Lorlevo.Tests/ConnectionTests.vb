@@ -81,6 +81,8 @@ Public Class ConnectionTests
         Assert.NotEmpty(Process.GetProcessesByName("iceweasel"))
         main.LaunchThread.Join()
         Assert.False(File.Exists(Profile))
+        ' As a user would, some time after the connection: the browser launcher has ended.
+        Threading.Thread.Sleep(1000)
 
         main.demarrerSUB()
         Assert.Empty(Process.GetProcessesByName("openvpn"))
@@ -100,5 +102,25 @@ Public Class ConnectionTests
         Next
         Assert.True(main.MonitorThread.Join(40000))
         Assert.Equal(Text("strConnectionLost"), Field(main, "MyNotifyIcon").BalloonTipText)
+    End Sub
+
+    <Fact>
+    Public Sub BrowserChatAndSiteLinksRecordTheirPages()
+        Dim main = DirectCast(DefaultForm("Main"), Main)
+        Dim before = Log("browser.log").Length
+        main.FirefoxToolStripMenuItem_Click()
+        WaitFor(Function() Log("browser.log").Length > before, 5)
+        Assert.Contains("(home page)", Log("browser.log").Substring(before))
+
+        before = Log("miranda.log").Length
+        main.OuvrirChatToolStripMenuItem_Click()
+        WaitFor(Function() Log("miranda.log").Length > before, 5)
+        Assert.StartsWith("started", Log("miranda.log").Substring(before))
+
+        before = Log("firefox.log").Length
+        Dim about = New AboutForm()
+        Handle(about, "LinkLabel1_LinkClicked", New Windows.Forms.LinkLabelLinkClickedEventArgs(Nothing))
+        WaitFor(Function() Log("firefox.log").Length > before, 5)
+        Assert.Contains("http://www.productsite.example/", Log("firefox.log").Substring(before))
     End Sub
 End Class

@@ -90,5 +90,12 @@ Public Class SettingsWindowsTests
         Assert.True(check.Join(10000))
         Assert.Equal(New Utils().GetVersionValue(), main.ServerVersion)
         Assert.True(Field(main, "MiseÀJourToolStripMenuItem").Available)
+
+        ' About shows the current and the available version.
+        Handle(main, "AboutLorlevoToolStripMenuItem_Click")
+        Dim about = DefaultForm("AboutForm")
+        Assert.True(about.Visible)
+        Assert.EndsWith(" : " & main.ServerVersion, Field(about, "LblServerVersion").Text)
+        Assert.EndsWith(" : " & Windows.Forms.Application.ProductVersion, Field(about, "lblCurrentVersion").Text)
     End Sub
 End Class
