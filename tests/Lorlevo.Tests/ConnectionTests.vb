@@ -6,7 +6,10 @@
 Public Class ConnectionTests
     Private ReadOnly Profile As String = Path.Combine(BinDir, "drakconnec.ovpn")
 
+    Private ReadOnly Daemon As DaemonFixture
+
     Public Sub New(ByVal fixture As DaemonFixture)
+        Daemon = fixture
         ResetSettings("draklanguage en")
     End Sub
 
@@ -26,21 +29,19 @@ Public Class ConnectionTests
         End While
     End Sub
 
-    ''' <summary>A new account, logged in through Main as the tray does it.</summary>
-    Private Function LoggedInMain() As Main
-        Dim user = NewUser()
-        Assert.Equal("yes", New AccountHelper().CreateAccount(user, "secret1"))
-        Dim main = DirectCast(DefaultForm("Main"), Main)
-        main.StartAuthentication(user, "secret1")
+    ''' <summary>A new account, logged in through Main with automatic connection on.</summary>
+    Private Function ConnectedMain() As Main
+        Call New Utils().SaveAutoConnect(True)
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
+        main.StartAuthentication(NewAccount(), "secret1")
+        WaitFor(Function() main.MonitorThread.IsAlive, 60)
+        Assert.True(main.MonitorThread.IsAlive)
         Return main
     End Function
 
     <Fact>
     Public Sub ProfileNamesTheNodeTheAccountsCertificatesAndTheProxyOnlyInModeThree()
-        Dim user = NewUser()
-        Dim accounts As New AccountHelper
-        Assert.Equal("yes", accounts.CreateAccount(user, "secret1"))
-        Dim drakkid = accounts.GetAccountStatus(user).DrakkardId
+        Dim drakkid = New AccountHelper().GetAccountStatus(NewAccount()).DrakkardId
         Dim nodes As New NodeHelper
 
         Dim node = nodes.GetParamStringForNode("")
@@ -71,10 +72,7 @@ Public Class ConnectionTests
 
     <Fact>
     Public Sub StartConnectsAndStopDisconnects()
-        Dim main = LoggedInMain()
-        main.demarrerSUB()
-        WaitFor(Function() main.MonitorThread.IsAlive, 60)
-        Assert.True(main.MonitorThread.IsAlive)
+        Dim main = ConnectedMain()
         Assert.True(Has108Address())
         Assert.Equal(Text("strNewConnectedToDrakNet") & "fr1", Field(main, "MyNotifyIcon").BalloonTipText)
         Assert.NotEmpty(Process.GetProcessesByName("openvpn"))
@@ -93,10 +91,7 @@ Public Class ConnectionTests
 
     <Fact>
     Public Sub MonitorReportsATunnelThatDroppedByItself()
-        Dim main = LoggedInMain()
-        main.StartLorlevoLaunchThread()
-        WaitFor(Function() main.MonitorThread.IsAlive, 60)
-        Assert.True(main.MonitorThread.IsAlive)
+        Dim main = ConnectedMain()
         For Each openvpn In Process.GetProcessesByName("openvpn")
             openvpn.Kill()
         Next
@@ -106,7 +101,7 @@ Public Class ConnectionTests
 
     <Fact>
     Public Sub BrowserChatAndSiteLinksRecordTheirPages()
-        Dim main = DirectCast(DefaultForm("Main"), Main)
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
         Dim before = Log("browser.log").Length
         main.FirefoxToolStripMenuItem_Click()
         WaitFor(Function() Log("browser.log").Length > before, 5)
@@ -122,5 +117,15 @@ Public Class ConnectionTests
         Handle(about, "LinkLabel1_LinkClicked", New Windows.Forms.LinkLabelLinkClickedEventArgs(Nothing))
         WaitFor(Function() Log("firefox.log").Length > before, 5)
         Assert.Contains("http://www.productsite.example/", Log("firefox.log").Substring(before))
+    End Sub
+
+    <Fact>
+    Public Sub AccountThatIsNotActiveGetsNoConnection()
+        Dim user = NewAccount()
+        Daemon.SetAccountField(user, 7, "2001-01-01")
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
+        main.StartAuthentication(user, "secret1")
+        Assert.Equal({"Your Trial Version of Lorlevo is outdated"}, AnswerMessageBoxes(AddressOf main.demarrerSUB))
+        Assert.False(main.LaunchThread.IsAlive)
     End Sub
 End Class

@@ -13,6 +13,7 @@ Public Class CreateAccountTests
 
     ''' <summary>Fills a create form and clicks its create button.</summary>
     Private Shared Sub Create(ByVal form As Object, ByVal user As String, ByVal pass As String, ByVal passVerif As String)
+        DefaultForm("Main", True)
         form.Show()
         Field(form, "txtUsername").Text = user
         Field(form, "txtPass").Text = pass
@@ -54,8 +55,7 @@ Public Class CreateAccountTests
 
     <Fact>
     Public Sub BadNamesShortPasswordsDifferingConfirmationAndTakenNamesAreRefused()
-        Dim taken = NewUser()
-        Assert.Equal("yes", New AccountHelper().CreateAccount(taken, "secret1"))
+        Dim taken = NewAccount()
         Dim accounts = File.ReadAllText(Path.Combine(Daemon.DataDir, "accounts.txt"))
         For Each form As Object In {New CreateTrial(), New CreatePaid()}
             Create(form, "abc", "secret1", "secret1")

@@ -11,18 +11,12 @@ Public Class DaemonJobsTests
         ResetSettings("draklanguage en")
     End Sub
 
-    Private Function NewAccount() As String
-        Dim user = NewUser()
-        Assert.Equal("yes", New AccountHelper().CreateAccount(user, "secret1"))
-        Return user
-    End Function
-
     <Fact>
     Public Sub StartRegistersAnUnknownClient()
         File.WriteAllText(Path.Combine(Daemon.DataDir, "clients.txt"), "")
         Dim client As New ClientHelper
         Assert.Equal("noreg", client.GetClientStatus())
-        DirectCast(DefaultForm("Main"), Main).StartLorlevoCheckClientStatus()
+        DirectCast(DefaultForm("Main", True), Main).StartLorlevoCheckClientStatus()
         Assert.Equal("1", client.GetClientStatus())
         Assert.True(DirectCast(DefaultForm("Main"), Main).ClientAuthorized)
     End Sub
@@ -30,7 +24,7 @@ Public Class DaemonJobsTests
     <Fact>
     Public Sub ClientThatCreatedAnAccountMayOpenNoNewTrial()
         NewAccount()
-        Dim main = DirectCast(DefaultForm("Main"), Main)
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.StartLorlevoCheckClientStatus()
         Assert.False(main.ClientAuthorized)
         Dim panel = DefaultForm("ControlPanel")
@@ -43,6 +37,7 @@ Public Class DaemonJobsTests
     <Fact>
     Public Sub LogInThroughTheLoginWindowStoresStatusDrakkardsAndAccount()
         Dim user = NewAccount()
+        DefaultForm("Main", True)
         Dim login = DefaultForm("Login")
         Field(login, "txtUsernameOk").Text = user
         Field(login, "txtPassOk").Text = "secret1"
@@ -70,7 +65,7 @@ Public Class DaemonJobsTests
     <Fact>
     Public Sub WrongPasswordIsRefusedAndNothingIsStored()
         Dim user = NewAccount()
-        Dim main = DirectCast(DefaultForm("Main"), Main)
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.StartAuthentication(user, "wrong12")
         Assert.Equal(Text("strWrongUserOrPass"), Field(main, "MyNotifyIcon").BalloonTipText)
         Assert.Equal("", New Utils().CheckAccount())
@@ -80,7 +75,7 @@ Public Class DaemonJobsTests
     Public Sub StoredCredentialsLogInAtStart()
         Dim user = NewAccount()
         ResetSettings("draklanguage en", "theuseraccount " & user & "|secret1")
-        Dim main = DirectCast(DefaultForm("Main"), Main)
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.Main_Load()
         Dim status = New Utils().ReadAccountStatus()
         Assert.Equal("1", status.activated)
@@ -90,7 +85,7 @@ Public Class DaemonJobsTests
     <Fact>
     Public Sub LogOutDeletesTheStoredAccountAndOpensTheLoginPage()
         ResetSettings("draklanguage en", "theuseraccount someone|secret1")
-        DirectCast(DefaultForm("Main"), Main).LogoutToolStripMenuItem_Click()
+        DirectCast(DefaultForm("Main", True), Main).LogoutToolStripMenuItem_Click()
         Assert.Equal("", New Utils().CheckAccount())
         Dim panel = DefaultForm("ControlPanel")
         Assert.True(panel.Visible)

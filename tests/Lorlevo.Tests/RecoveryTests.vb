@@ -11,9 +11,8 @@ Public Class RecoveryTests
 
     <Fact>
     Public Sub RecoveryFileNamesTheAccountAndGivesItANewPassword()
-        Dim user = NewUser()
+        Dim user = NewAccount()
         Dim accounts As New AccountHelper
-        Assert.Equal("yes", accounts.CreateAccount(user, "secret1"))
         Dim drakkid = accounts.GetAccountStatus(user).DrakkardId
         Dim file = Path.Combine(Path.GetTempPath(), "Lorlevo_Recovery_" & user & ".drak")
         Dim rec As New RecoveryHelper
@@ -36,9 +35,8 @@ Public Class RecoveryTests
 
     <Fact>
     Public Sub RecoveryWindowLeadsToANewPasswordThatLogsIn()
-        Dim user = NewUser()
+        Dim user = NewAccount()
         Dim accounts As New AccountHelper
-        Assert.Equal("yes", accounts.CreateAccount(user, "secret1"))
         accounts.GetAccountStatus(user)
         Dim file = Path.Combine(Path.GetTempPath(), user & ".drak")
         Call New RecoveryHelper().CreateDrakFile(file)

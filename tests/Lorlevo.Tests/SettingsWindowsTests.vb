@@ -81,11 +81,9 @@ Public Class SettingsWindowsTests
 
     <Fact>
     Public Sub LogInWithUpdateCheckOnShowsTheUpdateItem()
-        Dim user = NewUser()
-        Assert.Equal("yes", New AccountHelper().CreateAccount(user, "secret1"))
         Call New Utils().SaveAutoCheckUpdates(True)
-        Dim main = DirectCast(DefaultForm("Main"), Main)
-        main.StartAuthentication(user, "secret1")
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
+        main.StartAuthentication(NewAccount(), "secret1")
         Dim check = DirectCast(Field(main, "CheckThread"), Threading.Thread)
         Assert.True(check.Join(10000))
         Assert.Equal(New Utils().GetVersionValue(), main.ServerVersion)

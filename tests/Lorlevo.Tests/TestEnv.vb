@@ -77,6 +77,13 @@ Public Module TestEnv
     Public Function NewUser() As String
         Return "u" & Guid.NewGuid().ToString("N").Substring(0, 10)
     End Function
+
+    ''' <summary>A new trial account on the daemon stand-in, with the password "secret1".</summary>
+    Public Function NewAccount() As String
+        Dim user = NewUser()
+        Assert.Equal("yes", New AccountHelper().CreateAccount(user, "secret1"))
+        Return user
+    End Function
 End Module
 
 ''' <summary>
