@@ -16,6 +16,11 @@ Partial Friend Class MyApplication
     <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
     Protected Overrides Sub OnCreateMainForm()
         Me.MainForm = My.Forms.Main
+        ' Mono's NotifyIcon(IContainer) does not join the container, so disposing Main leaves the
+        ' tray icon to its finalizer, which at exit hangs or crashes on the finalizer thread.
+        ' Disposing it with Main, on the UI thread, removes it while the message loop still runs.
+        Dim trayForm As Main = My.Forms.Main
+        AddHandler trayForm.Disposed, Sub() trayForm.MyNotifyIcon.Dispose()
     End Sub
 
     Private Sub MyApplication_NetworkAvailabilityChanged(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.Devices.NetworkAvailableEventArgs) Handles Me.NetworkAvailabilityChanged
