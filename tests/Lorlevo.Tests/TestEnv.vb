@@ -100,6 +100,8 @@ Public Class DisposeFormsAttribute
 
     Public Overrides Sub After(ByVal methodUnderTest As MethodInfo)
         For Each form In Forms.GetType().GetProperties().Where(Function(p) Field(Forms, "m_" & p.Name) IsNot Nothing)
+            ' Mono keeps the tray icon out of the form's components (see MyApplication).
+            If form.Name = "Main" Then Field(Field(Forms, "m_Main"), "MyNotifyIcon").Dispose()
             form.SetValue(Forms, Nothing)
         Next
     End Sub
