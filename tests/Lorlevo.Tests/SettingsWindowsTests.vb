@@ -80,7 +80,7 @@ Public Class SettingsWindowsTests
     End Sub
 
     <Fact>
-    Public Sub LogInWithUpdateCheckOnShowsTheUpdateItem()
+    Public Sub LogInWithUpdateCheckOnShowsTheUpdateItemAndAboutShowsBothVersions()
         Call New Utils().SaveAutoCheckUpdates(True)
         Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.StartAuthentication(NewAccount(), "secret1")
@@ -95,5 +95,12 @@ Public Class SettingsWindowsTests
         Assert.True(about.Visible)
         Assert.EndsWith(" : " & main.ServerVersion, Field(about, "LblServerVersion").Text)
         Assert.EndsWith(" : " & Windows.Forms.Application.ProductVersion, Field(about, "lblCurrentVersion").Text)
+        ' So does the Control Panel's about tab, whose copy button copies the software reference.
+        Dim panel = New ControlPanel()
+        panel.Show()
+        Assert.EndsWith(" : " & main.ServerVersion, Field(panel, "LblServerVersion").Text)
+        Handle(panel, "btnCopy_Click")
+        Assert.Equal(Field(panel, "UniqueID").Text, Windows.Forms.Clipboard.GetText())
+        panel.Close()
     End Sub
 End Class
