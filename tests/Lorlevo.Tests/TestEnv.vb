@@ -73,6 +73,11 @@ Public Module TestEnv
         Return New Resources.ResourceManager("Lorlevo.WinFormStrings", GetType(Utils).Assembly).GetString(key)
     End Function
 
+    ''' <summary>A setting of the program's GlobalStrings, such as the daemon's address.</summary>
+    Public Function Setting(ByVal key As String) As String
+        Return New Resources.ResourceManager("Lorlevo.GlobalStrings", GetType(Utils).Assembly).GetString(key)
+    End Function
+
     ''' <summary>A user name that no other test uses.</summary>
     Public Function NewUser() As String
         Return "u" & Guid.NewGuid().ToString("N").Substring(0, 10)
@@ -121,7 +126,7 @@ Public Class DaemonFixture
         Proc = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & DataDir & """") With {.UseShellExecute = False})
         For i As Integer = 1 To 100
             Try
-                Using c As New Net.Sockets.TcpClient("127.0.0.1", 3000)
+                Using c As New Net.Sockets.TcpClient(Setting("SRVDrkDaemonIP"), CInt(Setting("SRVDrkDaemonPort")))
                     Return
                 End Using
             Catch ex As Net.Sockets.SocketException
