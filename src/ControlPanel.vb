@@ -122,6 +122,11 @@ Public Class ControlPanel
             TabPage3.Show()
             TabPage6.Dispose()
         End If
+        ' Mono draws a shown page even when its tab is not selected, over the selected one: the
+        ' other pages are hidden again, as the tab control then keeps them.
+        For Each page As TabPage In TabControl1.TabPages
+            If page IsNot TabControl1.SelectedTab Then page.Hide()
+        Next
         'verifie si le compte user est trial pour afficher le boutton de miranda securisé
         If MyUtils.ReadAccountStatus.status = "1" Then
             'c'est un acc trial

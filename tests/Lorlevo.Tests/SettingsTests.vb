@@ -27,6 +27,20 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub StoredAccountGivesTheControlPanelItsAccountTabsShowingOnlyTheSelectedOne()
+        ResetSettings("draklanguage en", "theuseraccount someone|secret1", "drakaccountstatus 1", "drakaccountactivated 1")
+        Dim panel = New ControlPanel()
+        panel.Show()
+        Dim tabs = DirectCast(Field(panel, "TabControl1"), Windows.Forms.TabControl)
+        Assert.Equal({"TabPage1", "TabPage2", "TabPage3", "TabPage7", "TabPage5"}, tabs.TabPages.Cast(Of Windows.Forms.TabPage)().Select(Function(p) p.Name).ToArray())
+        Assert.Equal("Someone", Field(panel, "lblUsername").Text)
+        For Each page As Windows.Forms.Control In tabs.TabPages
+            Assert.Equal(page Is tabs.SelectedTab, page.Visible)
+        Next
+        panel.Close()
+    End Sub
+
+    <Fact>
     Public Sub LanguageIsStoredEncodedAndReadBack()
         ResetSettings()
         Dim u As New Utils
