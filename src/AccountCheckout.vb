@@ -33,7 +33,8 @@ Public Class AccountCheckout
     ''' <summary>
     ''' The steps that CreateTrial and CreatePaid share once their own field rules passed: the
     ''' confirmation, the client's right to create, the name check and the creation. On success
-    ''' the creating form closes, the new user is logged in and this window shows the account.
+    ''' the creating form and the Control Panel close, the new user is logged in and this window
+    ''' shows the account.
     ''' </summary>
     Public Shared Sub CreateAndCheckout(ByVal creator As Form, ByVal user As String, ByVal pass As String, ByVal passVerif As String, ByVal lblFeedback As Label, ByVal errorPicture As PictureBox)
         Dim LocRM As New ResourceManager("Lorlevo.WinFormStrings", GetType(Main).Assembly)
@@ -56,6 +57,7 @@ Public Class AccountCheckout
             lblFeedback.Refresh()
             If MyAccountHelper.CreateAccount(user, pass) = "yes" Then
                 creator.Close()
+                My.Forms.ControlPanel.Close()
                 My.Forms.Main.StartAuthentication(user, pass)
                 My.Forms.AccountCheckout.username = user
                 My.Forms.AccountCheckout.password = pass

@@ -24,7 +24,10 @@ Public Class CreateAccountTests
     <Fact>
     Public Sub TrialAccountIsCreatedLoggedInAndItsRecoveryFileSaved()
         Dim user = NewUser()
-        Create(New CreateTrial(), user, "secret1", "secret1")
+        Dim panel = DefaultForm("ControlPanel", True)
+        panel.Show()
+        Handle(panel, "trialBtn_Click")
+        Create(DefaultForm("CreateTrial"), user, "secret1", "secret1")
 
         Assert.True(New AccountHelper().LoginAccount(user, "secret1"))
         Assert.Equal(user, New Utils().ReadAccountInfos().username)
@@ -37,6 +40,13 @@ Public Class CreateAccountTests
         AnswerMessageBoxes(Sub() Handle(checkout, "SaveFileDialog1_FileOk", New ComponentModel.CancelEventArgs()))
         Assert.Equal(New Utils().ReadAccountStatus().drakkid, New RecoveryHelper().ReadDrakFile(file))
         checkout.Close()
+
+        ' The Control Panel that the tray item opens now shows the account's pages.
+        Handle(DefaultForm("Main"), "ControlPanelToolStripMenuItem_Click")
+        panel = DefaultForm("ControlPanel")
+        Assert.True(panel.Visible)
+        Assert.True(Field(panel, "TabControl1").TabPages.Contains(Field(panel, "TabPage1")))
+        Assert.False(Field(panel, "TabControl1").TabPages.Contains(Field(panel, "TabPage6")))
     End Sub
 
     <Fact>
