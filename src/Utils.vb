@@ -112,6 +112,8 @@ Public Class Utils
                 Dim sReader As IO.Stream = resTest.GetResponseStream()
                 Dim readStream As New StreamReader(sReader)
                 reponse = readStream.ReadToEnd()
+                ' Mono keeps the connection until the response is closed; two left open block the next check.
+                resTest.Close()
 
                 theReturn = True
 
@@ -141,6 +143,8 @@ Public Class Utils
                     Dim sReader As IO.Stream = resTest.GetResponseStream()
                     Dim readStream As New StreamReader(sReader)
                     reponse = readStream.ReadToEnd()
+                    ' Closed as in mode 3, so that Mono frees the connection.
+                    resTest.Close()
                     theReturn = True
                 Catch ex As Exception
                     theReturn = False

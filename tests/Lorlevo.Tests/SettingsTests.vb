@@ -71,4 +71,38 @@ Public Class SettingsTests
         Assert.Equal("en", u.ReadLanguage())
     End Sub
 
+    ''' <summary>A proxy's answer, "ok", to each request on a connection, which stays open.</summary>
+    Private Shared Sub AnswerAsAProxy(ByVal listener As Net.Sockets.TcpListener)
+        Dim client = listener.AcceptTcpClient()
+        Threading.ThreadPool.QueueUserWorkItem(Sub() AnswerAsAProxy(listener))
+        Dim stream = client.GetStream()
+        Dim reader As New StreamReader(stream)
+        Try
+            While reader.ReadLine() IsNot Nothing
+                While reader.ReadLine() <> ""
+                End While
+                Dim answer = System.Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: 2" & vbCrLf & vbCrLf & "ok")
+                stream.Write(answer, 0, answer.Length)
+            End While
+        Catch ex As IOException
+            ' The client dropped the connection.
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InternetCheckThroughTheProxyPassesEachTime()
+        ResetSettings("draklanguage en")
+        Dim proxy As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        proxy.Start()
+        Threading.ThreadPool.QueueUserWorkItem(Sub() AnswerAsAProxy(proxy))
+        Dim u As New Utils
+        u.SaveProxy("127.0.0.1", CType(proxy.LocalEndpoint, Net.IPEndPoint).Port.ToString(), False)
+        u.SaveLorlevoClientProxyConf(3)
+        For i As Integer = 1 To 3
+            Dim check = Threading.Tasks.Task.Run(Function() u.CheckConnect())
+            Assert.True(check.Wait(10000), "check " & i & " still waits")
+            Assert.True(check.Result)
+        Next
+    End Sub
+
 End Class
