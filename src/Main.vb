@@ -92,6 +92,20 @@ Public Class Main
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>
+    ''' Changes the tray icon, its text or its balloon on the UI thread, for the worker threads.
+    ''' Mono's NotifyIcon rebuilds the bitmap that the UI thread paints, and a balloon shown from a
+    ''' thread with no message loop never closes. The changes are queued in order without waiting,
+    ''' as the UI thread may itself be waiting for the worker; Mono's InvokeRequired reads False
+    ''' while Load runs, so the handle is what is asked.
+    ''' </summary>
+    Private Sub UpdateTray(ByVal Change As MethodInvoker)
+        If IsHandleCreated Then
+            BeginInvoke(Change)
+        Else
+            Change()
+        End If
+    End Sub
     Private Sub StartLorlevoMonitoring()
         'Start the Monitor
         MonitorThread = New Threading.Thread(AddressOf LaunchMonitor)
@@ -128,9 +142,11 @@ Public Class Main
                 ' When drakkards are already complete nothing here touches IsAccountSync, so it
                 ' keeps the True that StartAuthentication set before starting this thread.
                 If utilAuthenticated.ReadDrakkardComplete() = False Then
-                    MyNotifyIcon.BalloonTipText = LocRM.GetString("strRetrieveDrakkards")
-                    MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                    MyNotifyIcon.ShowBalloonTip(500)
+                    UpdateTray(Sub()
+                                   MyNotifyIcon.BalloonTipText = LocRM.GetString("strRetrieveDrakkards")
+                                   MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                                   MyNotifyIcon.ShowBalloonTip(500)
+                               End Sub)
                     If MyDrakkardManager.getDrakkards(utilAuthenticated.ReadAccountStatus.drakkid) = False Then
                         MyDrakkardManager.DeleteAllDrakkards()
                         DrakkardsValid = False
@@ -329,18 +345,22 @@ Public Class Main
             'CheckConnectivity
             If (MyUtilsInstance.CheckConnect()) Then
 
-                MyNotifyIcon.BalloonTipText = LocRM.GetString("strInitializing")
-                MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
-                MyNotifyIcon.ShowBalloonTip(1000)
+                UpdateTray(Sub()
+                               MyNotifyIcon.BalloonTipText = LocRM.GetString("strInitializing")
+                               MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                               MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
+                               MyNotifyIcon.ShowBalloonTip(1000)
+                           End Sub)
                 Dim osVersion As String = System.Environment.OSVersion.Platform.ToString()
                 If MyUtils.wmiNetAdapterInfo() = True Then
                     Threading.Thread.Sleep(1000)
                 Else
-                    MyNotifyIcon.BalloonTipText = LocRM.GetString("strConfigureTap")
-                    MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                    MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
-                    MyNotifyIcon.ShowBalloonTip(1000)
+                    UpdateTray(Sub()
+                                   MyNotifyIcon.BalloonTipText = LocRM.GetString("strConfigureTap")
+                                   MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                                   MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
+                                   MyNotifyIcon.ShowBalloonTip(1000)
+                               End Sub)
                     ' Check if TAP Device is correctly Installed
                     '--------------------------------------------
                     Dim startinfo2 As New ProcessStartInfo
@@ -384,21 +404,25 @@ Public Class Main
                 Startinfo.UseShellExecute = False
                 Startinfo.FileName = Application.StartupPath & "\DATA\App\bin\openvpn.exe"
 
-                MyNotifyIcon.BalloonTipText = LocRM.GetString("strAuthToSRV")
-                MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
-                MyNotifyIcon.ShowBalloonTip(1000)
+                UpdateTray(Sub()
+                               MyNotifyIcon.BalloonTipText = LocRM.GetString("strAuthToSRV")
+                               MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                               MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
+                               MyNotifyIcon.ShowBalloonTip(1000)
+                           End Sub)
 
                 ' "NODATA" means no node is available. Any other return value is appended to the
                 ' connected balloon text below.
                 Dim err As String = MyNodeHelper.GetParamStringForNode("")
 
-                MyNotifyIcon.Icon = My.Resources.LorlevoLoadIcon
-                MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strConnecting") + "...."
-                MyNotifyIcon.BalloonTipText = LocRM.GetString("strConnectingToDrakNet") + "... "
-                MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
-                MyNotifyIcon.ShowBalloonTip(1000)
+                UpdateTray(Sub()
+                               MyNotifyIcon.Icon = My.Resources.LorlevoLoadIcon
+                               MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strConnecting") + "...."
+                               MyNotifyIcon.BalloonTipText = LocRM.GetString("strConnectingToDrakNet") + "... "
+                               MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                               MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
+                               MyNotifyIcon.ShowBalloonTip(1000)
+                           End Sub)
                 Threading.Thread.Sleep(1000)
                 'LaunchProxyDetection
                 '-------------------------------
@@ -418,11 +442,13 @@ Public Class Main
                     ' branch forces an exit after about 50 s of 500 ms passes.
                     While IsConnected = False
 
-                        If j Mod 2 = 0 Then
-                            MyNotifyIcon.Icon = My.Resources.LorlevoStopIcon
-                        Else
-                            MyNotifyIcon.Icon = My.Resources.LorlevoLoadIcon
-                        End If
+                        UpdateTray(Sub()
+                                       If j Mod 2 = 0 Then
+                                           MyNotifyIcon.Icon = My.Resources.LorlevoStopIcon
+                                       Else
+                                           MyNotifyIcon.Icon = My.Resources.LorlevoLoadIcon
+                                       End If
+                                   End Sub)
 
                         Dim MyAddresses() As System.Net.IPAddress
                         MyAddresses = System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName())
@@ -445,12 +471,14 @@ Public Class Main
                     ' j at 102.
                     If j < 100 Then
                         DrakkStarted = True
-                        MyNotifyIcon.Icon = My.Resources.LorlevoConnectedIcon
-                        MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strConnected")
-                        MyNotifyIcon.BalloonTipText = LocRM.GetString("strNewConnectedToDrakNet") + err
-                        MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                        MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
-                        MyNotifyIcon.ShowBalloonTip(1000)
+                        UpdateTray(Sub()
+                                       MyNotifyIcon.Icon = My.Resources.LorlevoConnectedIcon
+                                       MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strConnected")
+                                       MyNotifyIcon.BalloonTipText = LocRM.GetString("strNewConnectedToDrakNet") + err
+                                       MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                                       MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
+                                       MyNotifyIcon.ShowBalloonTip(1000)
+                                   End Sub)
                         Threading.Thread.Sleep(2000)
                         LaunchBrowser()
                         DrakkStarted = True
@@ -459,35 +487,41 @@ Public Class Main
                         StartLorlevoMonitoring()
                     Else
 
-                        MyNotifyIcon.Icon = My.Resources.LorlevoErrorIcon
-                        MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
-                        MyNotifyIcon.BalloonTipText = LocRM.GetString("strDrakNetUnreachable")
-                        MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                        MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
-                        MyNotifyIcon.ShowBalloonTip(1000)
+                        UpdateTray(Sub()
+                                       MyNotifyIcon.Icon = My.Resources.LorlevoErrorIcon
+                                       MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
+                                       MyNotifyIcon.BalloonTipText = LocRM.GetString("strDrakNetUnreachable")
+                                       MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                                       MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
+                                       MyNotifyIcon.ShowBalloonTip(1000)
+                                   End Sub)
                         KillOpenVPN()
                         DrakkStarted = False
                     End If
                 Else
                     'No Data for a node (server do not respond or not anymore an open node).
-                    MyNotifyIcon.Icon = My.Resources.LorlevoErrorIcon
-                    MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
-                    MyNotifyIcon.BalloonTipText = LocRM.GetString("strDrakNetUnreachable")
-                    MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                    MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
-                    MyNotifyIcon.ShowBalloonTip(1000)
+                    UpdateTray(Sub()
+                                   MyNotifyIcon.Icon = My.Resources.LorlevoErrorIcon
+                                   MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
+                                   MyNotifyIcon.BalloonTipText = LocRM.GetString("strDrakNetUnreachable")
+                                   MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                                   MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
+                                   MyNotifyIcon.ShowBalloonTip(1000)
+                               End Sub)
                     KillOpenVPN()
                     DrakkStarted = False
                 End If
             Else
                 'No Internet Connexion
                 DrakkStarted = False
-                MyNotifyIcon.Icon = My.Resources.LorlevoStopIcon
-                MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
-                MyNotifyIcon.BalloonTipText = LocRM.GetString("strNoInternetConn")
-                MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
-                MyNotifyIcon.ShowBalloonTip(1000)
+                UpdateTray(Sub()
+                               MyNotifyIcon.Icon = My.Resources.LorlevoStopIcon
+                               MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
+                               MyNotifyIcon.BalloonTipText = LocRM.GetString("strNoInternetConn")
+                               MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                               MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
+                               MyNotifyIcon.ShowBalloonTip(1000)
+                           End Sub)
                 KillOpenVPN()
             End If
 
@@ -497,12 +531,14 @@ Public Class Main
             ' The inner Try lets a failure while updating the tray still reach the MsgBox.
             Try
                 'Disconnection Proc
-                MyNotifyIcon.Icon = My.Resources.LorlevoStopIcon
-                MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strError")
-                MyNotifyIcon.BalloonTipText = LocRM.GetString("strCancelConn")
-                MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Error
-                MyNotifyIcon.ShowBalloonTip(1000)
+                UpdateTray(Sub()
+                               MyNotifyIcon.Icon = My.Resources.LorlevoStopIcon
+                               MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strError")
+                               MyNotifyIcon.BalloonTipText = LocRM.GetString("strCancelConn")
+                               MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                               MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Error
+                               MyNotifyIcon.ShowBalloonTip(1000)
+                           End Sub)
                 DrakkStarted = False
 
             Catch ex2 As Exception
@@ -541,10 +577,12 @@ Public Class Main
                 If Not ServerVersion = CurrentVersion Then
                     'New Version is available
                     MiseÀJourToolStripMenuItem.Visible = True
-                    MyNotifyIcon.BalloonTipText = LocRM.GetString("strNewDrakVersion")
-                    MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-                    MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
-                    MyNotifyIcon.ShowBalloonTip(1000)
+                    UpdateTray(Sub()
+                                   MyNotifyIcon.BalloonTipText = LocRM.GetString("strNewDrakVersion")
+                                   MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                                   MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Warning
+                                   MyNotifyIcon.ShowBalloonTip(1000)
+                               End Sub)
                 End If
             End If
         Catch ex As Exception
@@ -567,11 +605,13 @@ Public Class Main
             End Select
         End If
 
-        MyNotifyIcon.BalloonTipText = LocRM.GetString("strInitClient")
-        MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-        MyNotifyIcon.BalloonTipIcon = ToolTipIcon.None
-        ' Shown before the connectivity check, so it appears even when offline.
-        MyNotifyIcon.ShowBalloonTip(1)
+        UpdateTray(Sub()
+                       MyNotifyIcon.BalloonTipText = LocRM.GetString("strInitClient")
+                       MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                       MyNotifyIcon.BalloonTipIcon = ToolTipIcon.None
+                       ' Shown before the connectivity check, so it appears even when offline.
+                       MyNotifyIcon.ShowBalloonTip(1)
+                   End Sub)
         Dim Mystatus As String
         Dim MyClientHelper As New ClientHelper
         If MyUtilsInstance.CheckConnect() = True Then
@@ -640,12 +680,14 @@ Public Class Main
 
             ErrorBrowser()
 
-            MyNotifyIcon.Icon = My.Resources.LorlevoErrorIcon
-            MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
-            MyNotifyIcon.BalloonTipText = LocRM.GetString("strConnectionLost")
-            MyNotifyIcon.BalloonTipTitle = "Lorlevo"
-            MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Error
-            MyNotifyIcon.ShowBalloonTip(1000)
+            UpdateTray(Sub()
+                           MyNotifyIcon.Icon = My.Resources.LorlevoErrorIcon
+                           MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strNotConnected")
+                           MyNotifyIcon.BalloonTipText = LocRM.GetString("strConnectionLost")
+                           MyNotifyIcon.BalloonTipTitle = "Lorlevo"
+                           MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Error
+                           MyNotifyIcon.ShowBalloonTip(1000)
+                       End Sub)
             DrakkStarted = False
         Catch ex As Exception
         End Try
@@ -692,19 +734,27 @@ Public Class Main
         For i As Integer = 0 To UBound(MyProcesses)
             ' Processes are matched by name, so any OpenVPN or OpenVPN GUI instance on the machine
             ' is killed, not just the one started here.
-            If MyProcesses(i).ProcessName.ToUpper = "OPENVPN-GUI" Or MyProcesses(i).ProcessName.ToUpper = "OPENVPN" Then
-                MyProcesses(i).Kill()
-            End If
+            Try
+                If MyProcesses(i).ProcessName.ToUpper = "OPENVPN-GUI" Or MyProcesses(i).ProcessName.ToUpper = "OPENVPN" Then
+                    MyProcesses(i).Kill()
+                End If
+            Catch ex As InvalidOperationException
+                ' Mono reads a process's name only when asked: one that has ended since has none.
+            End Try
         Next
     End Sub
     Private Function CheckIceWeasel()
         Dim MyProcesses As Process() = System.Diagnostics.Process.GetProcesses()
         Dim i As Integer
         For i = 0 To UBound(MyProcesses)
-            If MyProcesses(i).ProcessName.ToUpper = "ICEWEASEL" Then
-                'Is Opened
-                Return True
-            End If
+            Try
+                If MyProcesses(i).ProcessName.ToUpper = "ICEWEASEL" Then
+                    'Is Opened
+                    Return True
+                End If
+            Catch ex As InvalidOperationException
+                ' Ended since the list was taken (see KillOpenVPN).
+            End Try
         Next i
         Return False
     End Function
@@ -769,7 +819,8 @@ Public Class Main
     Private Sub ShowWebAccount(ByVal sender As Object, ByVal e As System.EventArgs)
         System.Diagnostics.Process.Start("http://www.lorlevo.example/index.php?option=com_jumi&fileid=5&Itemid=4")
     End Sub
-    Private Sub MyNotifyIcon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyNotifyIcon.Click
+    ' MouseUp, raised on every release as Click is on Windows: Mono stops raising Click after a double-click.
+    Private Sub MyNotifyIcon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyNotifyIcon.MouseUp
 
         'Reset action button for Panel
         RemoveHandler ValToolStripMenuItem.Click, AddressOf ShowWebAccount

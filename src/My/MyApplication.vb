@@ -36,10 +36,14 @@ Partial Friend Class MyApplication
         For intLoopVar = 0 To UBound(OVpnProc)
             ' Names are compared upper-cased, so case is ignored; every process with either name
             ' is stopped.
-            If OVpnProc(intLoopVar).ProcessName.ToUpper = "OPENVPN-GUI" Or _
-               OVpnProc(intLoopVar).ProcessName.ToUpper = "OPENVPN" Then
-                OVpnProc(intLoopVar).Kill()
-            End If
+            Try
+                If OVpnProc(intLoopVar).ProcessName.ToUpper = "OPENVPN-GUI" Or _
+                   OVpnProc(intLoopVar).ProcessName.ToUpper = "OPENVPN" Then
+                    OVpnProc(intLoopVar).Kill()
+                End If
+            Catch ex As InvalidOperationException
+                ' Mono reads a process's name only when asked: one that has ended since has none.
+            End Try
         Next
 
     End Sub

@@ -63,6 +63,23 @@ Public Class DaemonJobsTests
     End Sub
 
     <Fact>
+    Public Sub TrayMenuFollowsLogInAndLogOutAfterTheIconWasDoubleClicked()
+        Dim user = NewAccount()
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
+        main.StartAuthentication(user, "secret1")
+        ' The icon's own raising members, as Mono calls them on a double-click and on a release.
+        Dim tray = Field(main, "MyNotifyIcon")
+        Dim raise = Sub(name As String, e As EventArgs) tray.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tray, {e})
+        raise("OnDoubleClick", EventArgs.Empty)
+        raise("OnMouseUp", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal(user & " : Trial - Active", Field(main, "ValToolStripMenuItem").Text)
+
+        main.LogoutToolStripMenuItem_Click()
+        raise("OnMouseUp", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal(Text("strLoginStrip"), Field(main, "ValToolStripMenuItem").Text)
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordIsRefusedAndNothingIsStored()
         Dim user = NewAccount()
         Dim main = DirectCast(DefaultForm("Main", True), Main)
