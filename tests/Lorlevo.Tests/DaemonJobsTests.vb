@@ -70,12 +70,13 @@ Public Class DaemonJobsTests
         ' The icon's own raising members, as Mono calls them on a double-click and on a release.
         Dim tray = Field(main, "MyNotifyIcon")
         Dim raise = Sub(name As String, e As EventArgs) tray.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tray, {e})
+        Dim release As New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0)
         raise("OnDoubleClick", EventArgs.Empty)
-        raise("OnMouseUp", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+        raise("OnMouseUp", release)
         Assert.Equal(user & " : Trial - Active", Field(main, "ValToolStripMenuItem").Text)
 
         main.LogoutToolStripMenuItem_Click()
-        raise("OnMouseUp", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+        raise("OnMouseUp", release)
         Assert.Equal(Text("strLoginStrip"), Field(main, "ValToolStripMenuItem").Text)
     End Sub
 
