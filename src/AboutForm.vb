@@ -38,6 +38,7 @@ Public Class AboutForm
         Info.Arguments = "-new-tab http://www.productsite.example/"
         Proc.StartInfo = Info
         Proc.Start()
+        Proc.Dispose()
 
     End Sub
 End Class

@@ -76,14 +76,13 @@ Public Class ClientHelper
             Try
                 daemonHelper.requete(ret, 51, New String() {GetUniqueIdentifierMD5()})
 
+                If ret(0) = "true" Then
+                    res = True
+                End If
             Catch ex As Exception
                 res = False
             End Try
 
-
-            If ret(0) = "true" Then
-                res = True
-            End If
 
         Else
             res = False

@@ -454,11 +454,13 @@ Public Class ControlPanel
                 System.IO.File.Copy(OpenFileDialog1.FileName, Application.StartupPath & "\DATA\App\bin\recovery.drak", True) 'bin\recovery.drak
                 Dim counter As Integer = 0
                 thr = New System.Threading.Thread(AddressOf startRecovery)
+                ' An earlier send's reply must not count as this one's.
+                resp = ""
                 LoadingInfos = True
                 thr.Start()
                 ' This polls on the UI thread every 500 ms until startRecovery sets resp. The loop
-                ' gives up once counter passes 60, which is 62 sleeps, or about 31 s. The form
-                ' does not respond during that time.
+                ' gives up once counter passes 60, which is 62 sleeps, or about 31 s. The form's
+                ' messages are handled between sleeps, so it still paints.
                 Do While LoadingInfos = True
                     If counter > 60 Then
                         LoadingInfos = False
@@ -466,6 +468,7 @@ Public Class ControlPanel
                         LoadingInfos = False
                     End If
                     System.Threading.Thread.Sleep(500)
+                    Application.DoEvents()
                     counter = counter + 1
                 Loop
                 ' An empty reply and "NODATA" both count as a failed recovery.

@@ -20,13 +20,15 @@ Public Class DrakkardManager
 
         If Daemonconnector.connexion Then
             Try
-                ' Request failures are ignored, and parsing uses whatever KeepData then holds.
+                ' Request failures are ignored here; with no reply at all the fetch fails below.
                 Daemonconnector.requete(KeepData, 61, drakkid, MyUtils.ReadAccountStatus.status)
             Catch ex As Exception
             End Try
         End If
 
         Daemonconnector.deconnexion()
+
+        If KeepData.Length = 0 Then Return False
 
         KeepInt = 0
         i = 1

@@ -110,6 +110,8 @@ Public Class Main
         'Start the Monitor
         MonitorThread = New Threading.Thread(AddressOf LaunchMonitor)
         MonitorThread.Name = "Monitor"
+        ' It ends with the program, so a restart leaves no old process watching the new tunnel.
+        MonitorThread.IsBackground = True
         MonitorThread.Start()
 
     End Sub
@@ -380,8 +382,9 @@ Public Class Main
                     startinfo2.WorkingDirectory = Application.StartupPath & "\DATA\App\bin\" & MyTapDrv
                     MyProcessDriver = Process.Start(startinfo2)
 
-                    ' Polls every second with no upper bound until WMI reports the adapter.
-                    While MyUtils.wmiNetAdapterInfo() = False
+                    ' Polls every second until WMI reports the adapter, or until the installer
+                    ' has ended without one (it failed), when the launch goes on and fails.
+                    While MyUtils.wmiNetAdapterInfo() = False And Not MyProcessDriver.HasExited
                         Threading.Thread.Sleep(1000)
                     End While
                 End If
@@ -438,7 +441,7 @@ Public Class Main
                     MyProcess.StartInfo = Startinfo
                     MyProcess.Start()
 
-                    ' Success means any local address whose text contains "10.8". The j > 100
+                    ' Success means any local address in 10.8. The j > 100
                     ' branch forces an exit after about 50 s of 500 ms passes.
                     While IsConnected = False
 
@@ -453,7 +456,7 @@ Public Class Main
                         Dim MyAddresses() As System.Net.IPAddress
                         MyAddresses = System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName())
                         For Each MyAddress In MyAddresses
-                            If MyAddress.ToString().Contains("10.8") Then
+                            If MyAddress.ToString().StartsWith("10.8.") Then
                                 IsConnected = True
                             ElseIf j > 100 Then
                                 IsConnected = True
@@ -544,13 +547,15 @@ Public Class Main
             Catch ex2 As Exception
             End Try
 
-            MsgBox(ex.Message)
+            ' A Stop or Log out aborts this thread: that is no error to show.
+            If Not TypeOf ex Is Threading.ThreadAbortException Then MsgBox(ex.Message)
+        Finally
+            ' This runs after the success path, the Catch and an abort, so the temporary node
+            ' file is deleted in every case.
+            isLoading = False
+            'Delete nodes configuration file
+            MyNodeHelper.DeleteTempNodeFile()
         End Try
-        ' This runs after both the success path and the Catch, so the temporary node file is
-        ' deleted in every case.
-        isLoading = False
-        'Delete nodes configuration file
-        MyNodeHelper.DeleteTempNodeFile()
 
 
     End Sub
@@ -658,15 +663,16 @@ Public Class Main
             Dim MyAddresses() As System.Net.IPAddress
             Dim RetourConnection As Boolean = True
             Dim j As Integer = 0
-            ' j counts failed checks, five seconds apart. Within one pass a matching address
-            ' resets j to 0 and every other address adds one, so the total depends on address
-            ' order. With no network at all, five passes (about 25 s) end the loop.
+            ' j counts failed checks, five seconds apart. Within one pass a tunnel address
+            ' resets j to 0 and ends the pass; each other address before it adds one. With no
+            ' network at all, five passes (about 25 s) end the loop.
             While j < 5
                 If My.Computer.Network.IsAvailable = True Then
                     MyAddresses = System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName())
                     For Each MyAddress In MyAddresses
-                        If MyAddress.ToString().Contains("10.8") Then
+                        If MyAddress.ToString().StartsWith("10.8.") Then
                             j = 0
+                            Exit For
                         Else
                             j = j + 1
                         End If
@@ -740,6 +746,8 @@ Public Class Main
                 End If
             Catch ex As InvalidOperationException
                 ' Mono reads a process's name only when asked: one that has ended since has none.
+            Catch ex As System.ComponentModel.Win32Exception
+                ' A process of another account may not be stopped from here (see MyApplication).
             End Try
         Next
     End Sub
@@ -825,6 +833,7 @@ Public Class Main
         'Reset action button for Panel
         RemoveHandler ValToolStripMenuItem.Click, AddressOf ShowWebAccount
         RemoveHandler ValToolStripMenuItem.Click, AddressOf CreateAccount
+        RemoveHandler ValToolStripMenuItem.Click, AddressOf OpenPanel
         Dim Util As New Utils
         If Util.CheckAccount() = "" Then
             DémarrerToolStripMenuItem.Visible = False
@@ -1022,7 +1031,7 @@ Public Class Main
             ControlPanel.Show()
         End If
     End Sub
-    Sub OpenPanel()
+    Sub OpenPanel(ByVal sender As Object, ByVal e As System.EventArgs)
         ControlPanel.Show()
     End Sub
 

@@ -130,7 +130,7 @@ Public Class NodeHelper
         drconnecf.WriteLine("tls-auth " & "./Drakkards/" & MyConfig.name & "/ta.key 1")
         drconnecf.WriteLine("comp-lzo")
         drconnecf.WriteLine("verb 3")
-        drconnecf.WriteLine("cipher " & "DES-EDE3-CBC")
+        drconnecf.WriteLine("cipher " & MyConfig.cipher)
 
         drconnecf.WriteLine("push" & " " & Chr(34) & "route " & "10.8.128.1 255.255.255.252" & Chr(34))
 

@@ -53,7 +53,8 @@ Public Class Recovery
                 LoadingInfos = True
                 t.Start()
                 ' The worker signals by setting resp, and an empty resp means no answer yet. At
-                ' 500 ms per pass, the check count > 60 gives up after about 30 seconds.
+                ' 500 ms per pass, the check count > 60 gives up after about 30 seconds. The
+                ' window's messages are handled between passes, so it still paints.
                 While LoadingInfos = True
                     If count > 60 Then
                         LoadingInfos = False
@@ -61,6 +62,7 @@ Public Class Recovery
                         LoadingInfos = False
                     End If
                     System.Threading.Thread.Sleep(500)
+                    Application.DoEvents()
                     count += 1
                 End While
                 ' "NODATA" is handled like a timeout, because no user name was recovered.

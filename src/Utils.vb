@@ -97,8 +97,8 @@ Public Class Utils
                 Dim total As String = ReadProxyConfProxy.ProxyAdress + ":" + ReadProxyConfProxy.ProxyPort
                 Dim myProxy As New WebProxy(total, True)
 
-                'define credentials 
-                Dim myNetworkCredentials As New NetworkCredential("user", "pass")
+                'define credentials: the user's own
+                Dim myNetworkCredentials As NetworkCredential = CredentialCache.DefaultNetworkCredentials
 
                 'assign credentials to proxy 
                 myProxy.Credentials = myNetworkCredentials
@@ -128,8 +128,8 @@ Public Class Utils
                 Try
                     Dim myProxy As New WebProxy(WebRequest.GetSystemWebProxy.GetProxy(myUri).Host + ":" + WebRequest.GetSystemWebProxy.GetProxy(myUri).Port.ToString, True)
 
-                    'define credentials 
-                    Dim myNetworkCredentials As New NetworkCredential("user", "pass")
+                    'define credentials: the user's own
+                    Dim myNetworkCredentials As NetworkCredential = CredentialCache.DefaultNetworkCredentials
 
                     'assign credentials to proxy 
                     myProxy.Credentials = myNetworkCredentials
@@ -244,19 +244,22 @@ Public Class Utils
         Dim arrayAfter As New ArrayList
         myConfFile = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
 
-        objReader = New System.IO.StreamReader(myConfFile)
+        ' On a first start there is no file yet to keep lines from.
+        If System.IO.File.Exists(myConfFile) = True Then
+            objReader = New System.IO.StreamReader(myConfFile)
 
-        While objReader.Peek() <> -1
-            Dim line As String
-            line = objReader.ReadLine()
-            line = Crypt(line)
-            If line = "" Then
-            Else
-                ArrayBef.Add(line)
-                arrayAfter.Add(line)
-            End If
-        End While
-        objReader.Close()
+            While objReader.Peek() <> -1
+                Dim line As String
+                line = objReader.ReadLine()
+                line = Crypt(line)
+                If line = "" Then
+                Else
+                    ArrayBef.Add(line)
+                    arrayAfter.Add(line)
+                End If
+            End While
+            objReader.Close()
+        End If
 
         If System.IO.File.Exists(myConfFile) = True Then
             System.IO.File.Delete(myConfFile)
@@ -423,7 +426,7 @@ Public Class Utils
         Dim objReader As IO.StreamReader
         Dim myConfFile As String
 
-        myConfFile = Application.StartupPath & "\DATA\App\Lorlevo_client.conf"
+        myConfFile = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
 
         objReader = New IO.StreamReader(myConfFile)
 
@@ -903,22 +906,25 @@ Public Class Utils
         Dim objReader As System.IO.StreamReader
         Dim myConfFile As String
         myConfFile = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
-        objReader = New System.IO.StreamReader(myConfFile)
+        ' On a first start there is no file yet: no language is chosen.
+        If System.IO.File.Exists(myConfFile) = True Then
+            objReader = New System.IO.StreamReader(myConfFile)
 
-        While objReader.Peek() <> -1
-            Dim line As String
-            line = Crypt(objReader.ReadLine())
+            While objReader.Peek() <> -1
+                Dim line As String
+                line = Crypt(objReader.ReadLine())
 
-            If line.StartsWith("draklanguage") Then
-                temp1 = line
-                temp1 = temp1.Replace("draklanguage ", "")
+                If line.StartsWith("draklanguage") Then
+                    temp1 = line
+                    temp1 = temp1.Replace("draklanguage ", "")
 
-            End If
+                End If
 
 
-        End While
+            End While
 
-        objReader.Close()
+            objReader.Close()
+        End If
 
         Return temp1
 

@@ -43,6 +43,8 @@ Partial Friend Class MyApplication
                 End If
             Catch ex As InvalidOperationException
                 ' Mono reads a process's name only when asked: one that has ended since has none.
+            Catch ex As System.ComponentModel.Win32Exception
+                ' A process of another account may not be stopped from here; the others still are.
             End Try
         Next
 

@@ -9,7 +9,8 @@
 '   accounts.txt  userId|user|md5 of password|salted password|drakkid|status|creaDate|expDate
 '                 status 1 trial, 2 (any other value) paid; dates yyyy-MM-dd; the account is
 '                 activated until expDate has passed.
-'   nodes.txt     optional; otherwise the nodes.txt beside the exe: name proto host port
+'   nodes.txt     optional; otherwise the nodes.txt beside the exe: name proto host port [cipher]
+'   drop.txt      optional: op codes, one a line, on which the connection is closed unanswered
 Module Daemon
     Const TRIAL_DAYS As Integer = 7
     Const CLIENTS_HEADER As String = "# client id|status (1 registered, 0 an account was created from it)"
@@ -62,6 +63,10 @@ Module Daemon
                 Return
             End If
             While conn.ReadRequest(op, args)
+                If File.Exists(Path.Combine(dataDir, "drop.txt")) AndAlso File.ReadAllLines(Path.Combine(dataDir, "drop.txt")).Contains(op.ToString()) Then
+                    Log("op " & op & " dropped: connection closed unanswered")
+                    Exit While
+                End If
                 SyncLock dataLock
                     reply = HandleRequest(op, args)
                 End SyncLock
@@ -222,7 +227,7 @@ Module Daemon
         ' name, exectype, dev, proto, remote, resolv-retry, nobind, user, group, persist-key,
         ' persist-tun, ns-cert-type, comp-lzo, cipher
         Return {node(0), "client", "tap", node(1).ToLower(), node(2) & " " & node(3), "infinite", "nobind", "nobody", "nogroup", _
-                "persist-key", "persist-tun", "server", "comp-lzo", "DES-EDE3-CBC"}
+                "persist-key", "persist-tun", "server", "comp-lzo", If(node.Length > 4, node(4), "DES-EDE3-CBC")}
     End Function
 
     Function Drakkards(ByVal accounts As List(Of String()), ByVal drakkid As String) As String()

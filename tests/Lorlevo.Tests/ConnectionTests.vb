@@ -59,6 +59,17 @@ Public Class ConnectionTests
         Assert.Contains("proto tcp", lines)
         Assert.Contains("http-proxy proxy.local 3128", lines)
         Assert.Contains("ca ./Drakkards/" & node & "/ca.crt", lines)
+        Assert.Contains("cipher DES-EDE3-CBC", lines)
+
+        ' The node's own cipher.
+        Dim nodeList = Path.Combine(Daemon.DataDir, "nodes.txt")
+        File.WriteAllText(nodeList, "us1 tcp localhost 1443 AES-256-CBC" & vbLf)
+        Try
+            nodes.GetParamStringForNode("")
+        Finally
+            File.Delete(nodeList)
+        End Try
+        Assert.Contains("cipher AES-256-CBC", File.ReadAllLines(Profile))
     End Sub
 
     <Fact>
@@ -97,6 +108,52 @@ Public Class ConnectionTests
         Next
         Assert.True(main.MonitorThread.Join(40000))
         Assert.Equal(Text("strConnectionLost"), Field(main, "MyNotifyIcon").BalloonTipText)
+    End Sub
+
+    <Fact>
+    Public Sub MonitorKeepsATunnelWhoseAddressIsListedBeforeFiveOthers()
+        Dim main = ConnectedMain()
+        Dim add = Sub(args As String) Process.Start("ip", args).WaitForExit()
+        add("tuntap add dev lan0 mode tap")
+        Try
+            add("link set lan0 up")
+            For i As Integer = 1 To 5
+                add("addr add 192.0.2." & i & "/32 dev lan0")
+            Next
+            Assert.False(main.MonitorThread.Join(11000))
+        Finally
+            add("link delete lan0")
+            main.demarrerSUB()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FailedDriverInstallEndsTheWaitAndAStopWhileConnectingCleansUp()
+        Process.Start("ip", "link delete tap0901").WaitForExit()
+        Dim failing = Path.Combine(Path.GetTempPath(), "failing-installer")
+        Directory.CreateDirectory(failing)
+        File.WriteAllText(Path.Combine(failing, "tapinstall.exe"), "#!/bin/sh" & vbLf & "exit 1" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(failing, "tapinstall.exe")).WaitForExit()
+        Dim searchPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", failing & ":" & searchPath)
+        Dim main = DirectCast(DefaultForm("Main", True), Main)
+        Try
+            main.StartLorlevoLaunchThread()
+            Dim tray = Field(main, "MyNotifyIcon")
+            WaitFor(Function() tray.Text.Contains(Text("strConnecting")), 20)
+            Assert.Contains(Text("strConnecting"), tray.Text)
+
+            ' OpenVPN finds no adapter, so the launch waits for the tunnel: the user stops it.
+            Assert.Empty(AnswerMessageBoxes(Sub()
+                                                main.demarrerSUB()
+                                                main.LaunchThread.Join(10000)
+                                            End Sub))
+            Assert.False(main.isLoading)
+            Assert.False(File.Exists(Profile))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+            main.LaunchThread.Abort()
+        End Try
     End Sub
 
     <Fact>

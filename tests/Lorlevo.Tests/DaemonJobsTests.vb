@@ -16,6 +16,15 @@ Public Class DaemonJobsTests
         File.WriteAllText(Path.Combine(Daemon.DataDir, "clients.txt"), "")
         Dim client As New ClientHelper
         Assert.Equal("noreg", client.GetClientStatus())
+        ' A connection dropped before the daemon's answer registers nothing.
+        Dim drop = Path.Combine(Daemon.DataDir, "drop.txt")
+        File.WriteAllText(drop, "51")
+        Try
+            Assert.False(client.RegisterToServer())
+        Finally
+            File.Delete(drop)
+        End Try
+        Assert.Equal("noreg", client.GetClientStatus())
         DirectCast(DefaultForm("Main", True), Main).StartLorlevoCheckClientStatus()
         Assert.Equal("1", client.GetClientStatus())
         Assert.True(DirectCast(DefaultForm("Main"), Main).ClientAuthorized)

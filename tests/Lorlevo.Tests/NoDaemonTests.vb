@@ -12,6 +12,7 @@ Public Class NoDaemonTests
         Assert.False(New AccountHelper().LoginAccount("someone", "secret1"))
         Assert.Equal("NODATA", New RecoveryHelper().RecoveryUsername("1001"))
         Assert.Equal(0, New DrakkardManager().getNodeArray().Count)
+        Assert.False(New DrakkardManager().getDrakkards("1001"))
         File.Delete(Path.Combine(BinDir, "drakconnec.ovpn"))
         Assert.Equal("NODATA", New NodeHelper().GetParamStringForNode(""))
         Assert.False(File.Exists(Path.Combine(BinDir, "drakconnec.ovpn")))

@@ -4,8 +4,10 @@
 ''' </summary>
 <Collection("daemon")>
 Public Class RecoveryTests
+    Private ReadOnly Daemon As DaemonFixture
 
     Public Sub New(ByVal fixture As DaemonFixture)
+        Daemon = fixture
         ResetSettings("draklanguage en")
     End Sub
 
@@ -46,7 +48,12 @@ Public Class RecoveryTests
         Dim recovery = DefaultForm("Recovery")
         Assert.True(recovery.Visible)
         Field(recovery, "OpenFileDialog1").FileName = file
+        ' The window's messages are still handled while it waits for the daemon.
+        Dim sending = True, handledWhileSending = False
+        recovery.BeginInvoke(Sub() handledWhileSending = sending)
         Handle(recovery, "btnSend_Click")
+        sending = False
+        Assert.True(handledWhileSending)
         Dim newPass = DefaultForm("Recovery_NewPass")
         Assert.True(newPass.Visible)
         Assert.Equal(user, newPass.username)
@@ -72,6 +79,29 @@ Public Class RecoveryTests
             End Sub)
         Assert.Equal({Text("strPassRequires"), Text("strWrongPassValid"), Text("strWrongPassError")}, answers)
         newPass.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ControlPanelAnswersEachRecoveryFileSent()
+        Dim user = NewAccount()
+        Call New AccountHelper().GetAccountStatus(user)
+        Dim file = Path.Combine(Path.GetTempPath(), user & ".drak")
+        Call New RecoveryHelper().CreateDrakFile(file)
+        Dim foreign = Path.Combine(Path.GetTempPath(), "foreign.drak")
+        IO.File.WriteAllText(foreign, "no recovery here")
+        ResetSettings("draklanguage en")
+        DefaultForm("Main", True)
+        Dim panel = DefaultForm("ControlPanel")
+        panel.Show()
+        Field(panel, "OpenFileDialog1").FileName = file
+        Handle(panel, "btnSend_Click")
+        Assert.Equal(user, DefaultForm("Recovery_NewPass").username)
+
+        ' The same panel, opened again, with a file that is no recovery file and a slow daemon.
+        panel.Show()
+        Field(panel, "OpenFileDialog1").FileName = foreign
+        Daemon.Pause(2)
+        Assert.Equal({Text("strUnableToRecovery")}, AnswerMessageBoxes(Sub() Handle(panel, "btnSend_Click")))
     End Sub
 
     <Fact>

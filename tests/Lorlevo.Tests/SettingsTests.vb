@@ -3,9 +3,10 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub FirstStartShowsTheTrayIconAndTheLanguageWindow()
-        ResetSettings()
+        File.Delete(ConfFile)
         Dim main = DirectCast(DefaultForm("Main", True), Main)
         main.Main_Load()
+        Assert.Equal(1, New Utils().ReadLorlevoClientConf())
         Dim tray = Field(main, "MyNotifyIcon")
         Assert.True(tray.Visible)
         Assert.Same(Field(main, "ContextMenuStrip1"), tray.ContextMenuStrip)

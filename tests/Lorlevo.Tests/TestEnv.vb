@@ -146,6 +146,15 @@ Public Class DaemonFixture
         IO.File.WriteAllLines(file, lines)
     End Sub
 
+    ''' <summary>Stops the daemon for some seconds, as a daemon that answers slowly.</summary>
+    Public Sub Pause(ByVal seconds As Integer)
+        Process.Start("kill", "-STOP " & Proc.Id).WaitForExit()
+        Threading.ThreadPool.QueueUserWorkItem(Sub()
+                                                   Threading.Thread.Sleep(seconds * 1000)
+                                                   Process.Start("kill", "-CONT " & Proc.Id).WaitForExit()
+                                               End Sub)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Proc.Kill()
         Proc.WaitForExit()
