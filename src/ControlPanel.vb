@@ -558,7 +558,7 @@ Public Class ControlPanel
     End Sub
 
     Private Sub openBrowserBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles openBrowserBtn.Click
-        Main.FirefoxToolStripMenuItem_Click()
+        Main.BrowserToolStripMenuItem_Click()
     End Sub
 
     Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click

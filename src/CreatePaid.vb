@@ -51,7 +51,7 @@ Public Class CreatePaid
         Return True
     End Function
 
-    Private Sub CreateTrial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CreatePaid_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         PictureBox3.Visible = False
     End Sub
 

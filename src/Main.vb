@@ -65,7 +65,7 @@ Public Class Main
     ''' <summary>
     ''' Keeps the form hidden whenever its visibility changes, so only the tray icon is ever shown.
     ''' </summary>
-    Private Sub App_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub Main_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         Me.Visible = False
     End Sub
 
@@ -817,7 +817,7 @@ Public Class Main
     Private Sub MiseÀJourToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MiseÀJourToolStripMenuItem.Click
         System.Diagnostics.Process.Start("http://www.lorlevo.example/index.php?option=com_jumi&fileid=7&Itemid=14")
     End Sub
-    Sub FirefoxToolStripMenuItem_Click() Handles BrowserToolStripMenuItem.Click
+    Sub BrowserToolStripMenuItem_Click() Handles BrowserToolStripMenuItem.Click
         Dim MyStartInfo As System.Diagnostics.ProcessStartInfo
         MyStartInfo = New System.Diagnostics.ProcessStartInfo
         MyStartInfo.FileName = Application.StartupPath & "\DATA\Lorlevobrowser.exe"
@@ -828,7 +828,7 @@ Public Class Main
         System.Diagnostics.Process.Start("http://www.lorlevo.example/index.php?option=com_jumi&fileid=5&Itemid=4")
     End Sub
     ' MouseUp, raised on every release as Click is on Windows: Mono stops raising Click after a double-click.
-    Private Sub MyNotifyIcon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyNotifyIcon.MouseUp
+    Private Sub MyNotifyIcon_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyNotifyIcon.MouseUp
 
         'Reset action button for Panel
         RemoveHandler ValToolStripMenuItem.Click, AddressOf ShowWebAccount
@@ -1033,9 +1033,6 @@ Public Class Main
     End Sub
     Sub OpenPanel(ByVal sender As Object, ByVal e As System.EventArgs)
         ControlPanel.Show()
-    End Sub
-
-    Private Sub FirefoxToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowserToolStripMenuItem.Click
     End Sub
 
     Public Sub OuvrirChatToolStripMenuItem_Click() Handles OuvrirChatToolStripMenuItem.Click

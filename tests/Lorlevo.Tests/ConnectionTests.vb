@@ -160,7 +160,7 @@ Public Class ConnectionTests
     Public Sub BrowserChatAndSiteLinksRecordTheirPages()
         Dim main = DirectCast(DefaultForm("Main", True), Main)
         Dim before = Log("browser.log").Length
-        main.FirefoxToolStripMenuItem_Click()
+        main.BrowserToolStripMenuItem_Click()
         WaitFor(Function() Log("browser.log").Length > before, 5)
         Assert.Contains("(home page)", Log("browser.log").Substring(before))
 

@@ -67,7 +67,7 @@ Public Class DaemonJobsTests
         Dim main = DefaultForm("Main")
         Assert.Equal(Text("strBaloonAuthOK") & user, Field(main, "MyNotifyIcon").BalloonTipText)
         ' The tray item shows the account's status.
-        Handle(main, "MyNotifyIcon_Click")
+        Handle(main, "MyNotifyIcon_MouseUp")
         Assert.Equal(user & " : Trial - Active", Field(main, "ValToolStripMenuItem").Text)
     End Sub
 
