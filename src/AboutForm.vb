@@ -8,7 +8,7 @@ Public Class AboutForm
     End Sub
 
     Private Sub AboutForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim UID As ClientHelper
+        Dim MyClientHelper As ClientHelper
         Dim U As New Utils
 
         lblCurrentVersion.Text = LocRM.GetString("strCurrentVersion") & " : " & Application.ProductVersion
@@ -20,9 +20,9 @@ Public Class AboutForm
         WebBrowser1.DocumentText = LocRM.GetString("strDisclaimer")
 
         ' Get the Unique Hardware Id for this machine
-        UID = New ClientHelper
+        MyClientHelper = New ClientHelper
         ' This reference is recomputed each time the form loads.
-        UniqueID.Text = "Software Ref : " & UID.GetUniqueIdentifierMD5()
+        UniqueID.Text = "Software Ref : " & MyClientHelper.GetUniqueIdentifierMD5()
 
 
         btnOk.Focus()

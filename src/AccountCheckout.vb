@@ -10,8 +10,8 @@ Public Class AccountCheckout
     Public Sub New()
         'Gestion du culturel
         Dim savedLanguage As String
-        Dim LoginFactory As New Utils()
-        savedLanguage = LoginFactory.ReadLanguage()
+        Dim util As New Utils()
+        savedLanguage = util.ReadLanguage()
 
         If savedLanguage = "" Then
 

@@ -239,13 +239,13 @@ Public Class Main
                     ' as a trial.
                     If Util.ReadAccountStatus().activated = "0" Then
                         'Account Outdated
-                        Dim err As String = ""
+                        Dim AccountType As String = ""
                         If Util.ReadAccountStatus.status = "1" Then
-                            err = "Trial"
+                            AccountType = "Trial"
                         Else
-                            err = "Paid"
+                            AccountType = "Paid"
                         End If
-                        MsgBox("Your " + err + " Version of Lorlevo is outdated")
+                        MsgBox("Your " + AccountType + " Version of Lorlevo is outdated")
                     Else
                         StartLorlevoLaunchThread()
                     End If
@@ -416,7 +416,7 @@ Public Class Main
 
                 ' "NODATA" means no node is available. Any other return value is appended to the
                 ' connected balloon text below.
-                Dim err As String = MyNodeHelper.GetParamStringForNode("")
+                Dim NodeName As String = MyNodeHelper.GetParamStringForNode("")
 
                 UpdateTray(Sub()
                                MyNotifyIcon.Icon = My.Resources.LorlevoLoadIcon
@@ -429,7 +429,7 @@ Public Class Main
                 Threading.Thread.Sleep(1000)
                 'LaunchProxyDetection
                 '-------------------------------
-                If Not err = "NODATA" Then
+                If Not NodeName = "NODATA" Then
                     'Command to launch openVPN work is (Proxy authentation is ok through openVPN) openvpn --cd C:\Lorlevo\DATA\App\bin --config drakconnec.ovpn --auto-proxy
                     If NewProfile Then
                         Startinfo.Arguments = "--cd " + """" + Application.StartupPath + "\DATA\App\bin" + """" + " --config drakconnec.ovpn" & " --auto-proxy"
@@ -477,7 +477,7 @@ Public Class Main
                         UpdateTray(Sub()
                                        MyNotifyIcon.Icon = My.Resources.LorlevoConnectedIcon
                                        MyNotifyIcon.Text = "Lorlevo - " + LocRM.GetString("strConnected")
-                                       MyNotifyIcon.BalloonTipText = LocRM.GetString("strNewConnectedToDrakNet") + err
+                                       MyNotifyIcon.BalloonTipText = LocRM.GetString("strNewConnectedToDrakNet") + NodeName
                                        MyNotifyIcon.BalloonTipTitle = "Lorlevo"
                                        MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
                                        MyNotifyIcon.ShowBalloonTip(1000)
@@ -704,33 +704,33 @@ Public Class Main
     End Sub
     Private Sub ShowAccountStatus()
         Dim MyUtils As New Utils
-        Dim ErrLn1 As String
-        Dim ErrMessage As String = ""
+        Dim Activation As String
+        Dim AccountType As String = ""
         Dim MyCurrentAccountStatus As Utils.DataAccountStatus
         MyCurrentAccountStatus = MyUtils.ReadAccountStatus()
         ' Status "1" is shown as a trial. Every other value is shown as paid.
         If MyCurrentAccountStatus.status = "1" Then
-            ErrMessage = LocRM.GetString("strTrial")
+            AccountType = LocRM.GetString("strTrial")
         Else
-            ErrMessage = LocRM.GetString("strPaid")
+            AccountType = LocRM.GetString("strPaid")
         End If
-        ErrLn1 = ""
+        Activation = ""
         MyCurrentAccountStatus = MyUtils.ReadAccountStatus()
         ' Only "1" counts as active. Any other value also hides the start item.
         If MyCurrentAccountStatus.activated = "1" Then
             ValToolStripMenuItem.ForeColor = Color.Green
             ValToolStripMenuItem.Image = My.Resources.DrakValidMini
-            ErrLn1 = LocRM.GetString("strActive")
+            Activation = LocRM.GetString("strActive")
         Else
             ValToolStripMenuItem.ForeColor = Color.Red
             ValToolStripMenuItem.Image = My.Resources.DrakErrorMini
 
-            ErrLn1 = LocRM.GetString("strNotActive")
+            Activation = LocRM.GetString("strNotActive")
             DémarrerToolStripMenuItem.Visible = False
         End If
         ValToolStripMenuItem.Text = UserName
         ValToolStripMenuItem.Visible = True
-        ValToolStripMenuItem.Text = UserName & " : " & ErrMessage & " - " & ErrLn1
+        ValToolStripMenuItem.Text = UserName & " : " & AccountType & " - " & Activation
 
 
 
@@ -929,15 +929,15 @@ Public Class Main
         End If
 
         If MyUtils.ReadAccountStatus.activated = False Then
-            Dim err As String = ""
+            Dim AccountType As String = ""
             If MyUtils.ReadAccountStatus.status = "1" Then
-                err = "Trial"
+                AccountType = "Trial"
                 OuvrirChatToolStripMenuItem.Enabled = False
             Else
-                err = "Paid"
+                AccountType = "Paid"
                 OuvrirChatToolStripMenuItem.Enabled = True
             End If
-            MsgBox("Your " + err + " Version of Lorlevo is outdated")
+            MsgBox("Your " + AccountType + " Version of Lorlevo is outdated")
             Return
         End If
 

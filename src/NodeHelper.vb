@@ -10,56 +10,56 @@ Public Class NodeHelper
 
     Sub AddLineToNodeConf(ByVal line As String)
 
-        Dim nodefile As System.IO.StreamWriter
-        Dim nodefilelec As System.IO.StreamReader
+        Dim confWriter As System.IO.StreamWriter
+        Dim confReader As System.IO.StreamReader
         Dim readLines As ArrayList = New ArrayList
         Dim keptLines As ArrayList = New ArrayList
 
-        Dim ntlecline As String
+        Dim fileLine As String
 
-        Dim confnodename As String = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
+        Dim confFile As String = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
 
-        Dim clfns As String
-        Dim tline As String
+        Dim oldLine As String
+        Dim keptLine As String
 
         ' This throws if the settings file is missing, which happens before anything is deleted.
-        nodefilelec = New StreamReader(confnodename)
+        confReader = New StreamReader(confFile)
 
-        While nodefilelec.Peek >= 0
+        While confReader.Peek >= 0
 
-            ntlecline = nodefilelec.ReadLine
+            fileLine = confReader.ReadLine
 
             ' Blank lines are dropped, so the rewritten file never contains any.
-            If ntlecline <> "" Then
-                readLines.Add(ntlecline)
-                keptLines.Add(ntlecline)
+            If fileLine <> "" Then
+                readLines.Add(fileLine)
+                keptLines.Add(fileLine)
             End If
 
         End While
 
-        nodefilelec.Close()
+        confReader.Close()
 
-        If File.Exists(confnodename) Then
-            File.Delete(confnodename)
+        If File.Exists(confFile) Then
+            File.Delete(confFile)
         End If
 
         ' The loop walks readLines because removing from keptLines while enumerating it would
         ' throw. Each match removes one copy, so duplicate proxy lines all go.
-        For Each clfns In readLines
-            If clfns.Contains("http-proxy") Then
-                keptLines.Remove(clfns)
+        For Each oldLine In readLines
+            If oldLine.Contains("http-proxy") Then
+                keptLines.Remove(oldLine)
             End If
         Next
         ' The new line is always written last, replacing every earlier http-proxy line.
         keptLines.Add(line)
 
-        nodefile = New StreamWriter(confnodename)
+        confWriter = New StreamWriter(confFile)
 
-        For Each tline In keptLines
-            nodefile.WriteLine(tline)
+        For Each keptLine In keptLines
+            confWriter.WriteLine(keptLine)
         Next
 
-        nodefile.Close()
+        confWriter.Close()
 
     End Sub
 
@@ -69,7 +69,7 @@ Public Class NodeHelper
 
         Dim myu As Utils = New Utils
 
-        Dim drakkprofile As Utils.ProxyConf
+        Dim proxy As Utils.ProxyConf
 
         ' Callers must check for "NODATA"; otherwise they get the node name, which names the
         ' certificate folder.
@@ -77,29 +77,29 @@ Public Class NodeHelper
             Return "NODATA"
         End If
 
-        Dim drconnecf As System.IO.StreamWriter
-        Dim tmpfn As String = Application.StartupPath & "\DATA\App\bin\drakconnec.ovpn"
+        Dim profile As System.IO.StreamWriter
+        Dim profileFile As String = Application.StartupPath & "\DATA\App\bin\drakconnec.ovpn"
 
         ' A stale profile is removed so its lines never mix with the new ones.
-        If File.Exists(tmpfn) Then
-            IO.File.Delete(tmpfn)
+        If File.Exists(profileFile) Then
+            IO.File.Delete(profileFile)
         End If
 
-        drconnecf = New StreamWriter(tmpfn)
+        profile = New StreamWriter(profileFile)
 
 
-        drconnecf.WriteLine("client")
-        drconnecf.WriteLine("dev " & MyConfig.dev)
-        drconnecf.WriteLine("proto " & MyConfig.proto)
-        drconnecf.WriteLine("remote " & MyConfig.remote)
-        drconnecf.WriteLine("resolv-retry " & MyConfig.resolvretry)
-        drconnecf.WriteLine("nobind")
+        profile.WriteLine("client")
+        profile.WriteLine("dev " & MyConfig.dev)
+        profile.WriteLine("proto " & MyConfig.proto)
+        profile.WriteLine("remote " & MyConfig.remote)
+        profile.WriteLine("resolv-retry " & MyConfig.resolvretry)
+        profile.WriteLine("nobind")
 
 
-        drconnecf.WriteLine("user nobody")
-        drconnecf.WriteLine("group nogroup")
-        drconnecf.WriteLine("persist-key")
-        drconnecf.WriteLine("persist-tun")
+        profile.WriteLine("user nobody")
+        profile.WriteLine("group nogroup")
+        profile.WriteLine("persist-key")
+        profile.WriteLine("persist-tun")
 
         Dim tmphack As String
 
@@ -109,32 +109,32 @@ Public Class NodeHelper
         ' The proxy line is written only for client profile type 3.
         If myu.ReadLorlevoClientConf = 3 Then
 
-            drakkprofile = myu.ReadProxyConfProxy()
+            proxy = myu.ReadProxyConfProxy()
 
-            tmphack = drakkprofile.ProxyAdress
+            tmphack = proxy.ProxyAdress
 
-            drakkprofile = myu.ReadProxyConfProxy()
+            proxy = myu.ReadProxyConfProxy()
 
-            tmpport = drakkprofile.ProxyPort
+            tmpport = proxy.ProxyPort
 
-            drconnecf.WriteLine("http-proxy " & tmphack & " " & tmpport)
+            profile.WriteLine("http-proxy " & tmphack & " " & tmpport)
 
         End If
 
-        drconnecf.WriteLine("ca " & "./Drakkards/" & MyConfig.name & "/ca.crt")
+        profile.WriteLine("ca " & "./Drakkards/" & MyConfig.name & "/ca.crt")
         ' For example, node "fr1" and id 42 give "./Drakkards/fr1/Drk_42_fr1.crt".
-        drconnecf.WriteLine("cert " & "./Drakkards/" & MyConfig.name & "/Drk_" & (myu.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".crt")
-        drconnecf.WriteLine("key " & "./Drakkards/" & MyConfig.name & "/Drk_" & (myu.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".key")
-        drconnecf.WriteLine("ns-cert-type " & MyConfig.nscerttype)
+        profile.WriteLine("cert " & "./Drakkards/" & MyConfig.name & "/Drk_" & (myu.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".crt")
+        profile.WriteLine("key " & "./Drakkards/" & MyConfig.name & "/Drk_" & (myu.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".key")
+        profile.WriteLine("ns-cert-type " & MyConfig.nscerttype)
         ' Key direction 1 is the client side of tls-auth.
-        drconnecf.WriteLine("tls-auth " & "./Drakkards/" & MyConfig.name & "/ta.key 1")
-        drconnecf.WriteLine("comp-lzo")
-        drconnecf.WriteLine("verb 3")
-        drconnecf.WriteLine("cipher " & MyConfig.cipher)
+        profile.WriteLine("tls-auth " & "./Drakkards/" & MyConfig.name & "/ta.key 1")
+        profile.WriteLine("comp-lzo")
+        profile.WriteLine("verb 3")
+        profile.WriteLine("cipher " & MyConfig.cipher)
 
-        drconnecf.WriteLine("push" & " " & Chr(34) & "route " & "10.8.128.1 255.255.255.252" & Chr(34))
+        profile.WriteLine("push" & " " & Chr(34) & "route " & "10.8.128.1 255.255.255.252" & Chr(34))
 
-        drconnecf.Close()
+        profile.Close()
         Return MyConfig.name
 
     End Function

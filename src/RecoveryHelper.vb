@@ -8,10 +8,10 @@ Public Class RecoveryHelper
 
 
     Public Function CreateDrakFile(ByVal path As String)
-        Dim myfid As New System.Security.Permissions.FileIOPermission(System.Security.Permissions.FileIOPermissionAccess.Write, path)
+        Dim permission As New System.Security.Permissions.FileIOPermission(System.Security.Permissions.FileIOPermissionAccess.Write, path)
 
         Try
-            myfid.Demand()
+            permission.Demand()
             BuildDrakFile(path)
             Return True
         Catch ex As System.Security.SecurityException
@@ -67,7 +67,7 @@ Public Class RecoveryHelper
         Dim passarray As New ArrayList()
         Dim writeFile As New ArrayList()
 
-        Dim passname As String = ""
+        Dim drakkid As String = ""
 
         'Suppression du fichier s'il existe.
         If System.IO.File.Exists(path) Then
@@ -77,8 +77,8 @@ Public Class RecoveryHelper
         Dim myStatusDatas As Utils.DataAccountStatus
 
         myStatusDatas = MyUtils.ReadAccountStatus()
-        passname = myStatusDatas.drakkid
-        writeFile.Add("drakkey" & Crypt(passname))
+        drakkid = myStatusDatas.drakkid
+        writeFile.Add("drakkey" & Crypt(drakkid))
         Dim objWriter As New System.IO.StreamWriter(path)
 
         For Each line As String In writeFile

@@ -222,8 +222,8 @@ Public Class Utils
         For Each obj In objItems
             If TypeOf obj.ServiceName Is System.DBNull Then
             Else
-                Dim ServiceNann As String = obj.ServiceName
-                If ServiceNann.Contains("tap0901") Then
+                Dim ServiceName As String = obj.ServiceName
+                If ServiceName.Contains("tap0901") Then
                     ret = True
                 End If
             End If
@@ -507,7 +507,7 @@ Public Class Utils
 
     Public Function ReadAccountInfos() As AccountInfos
 
-        Dim ProxPart As AccountInfos = Nothing
+        Dim Infos As AccountInfos = Nothing
         Dim objReader As IO.StreamReader
         Dim myConfFile As String
         myConfFile = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
@@ -520,15 +520,15 @@ Public Class Utils
             If line.StartsWith("theuseraccount") Then
                 Dim temp1 As String = line
                 temp1 = temp1.Replace("theuseraccount ", "")
-                ProxPart.username = temp1.Substring(0, temp1.IndexOf("|"))
-                ProxPart.password = temp1.Substring(temp1.IndexOf("|") + 1).Trim
+                Infos.username = temp1.Substring(0, temp1.IndexOf("|"))
+                Infos.password = temp1.Substring(temp1.IndexOf("|") + 1).Trim
 
             End If
         End While
 
         objReader.Close()
 
-        Return ProxPart
+        Return Infos
 
     End Function
 

@@ -7,16 +7,16 @@ Public Class userCreation
     ''' Culture is set before InitializeComponent, whose ApplyResources calls pick text by it.
     ''' </summary>
     Public Sub New()
-        Dim log As String
+        Dim lang As String
         Dim util As New Utils
-        log = util.ReadLanguage
+        lang = util.ReadLanguage
         ' An empty saved choice means English.
-        If log = "" Then
+        If lang = "" Then
             Thread.CurrentThread.CurrentUICulture = New CultureInfo("en-US")
             InitializeComponent()
         Else
             ' Values other than "fr" or "en" keep the thread's current UI culture.
-            Select Case log
+            Select Case lang
                 Case "fr"
                     Thread.CurrentThread.CurrentUICulture = New CultureInfo("fr-Fr")
                 Case "en"
