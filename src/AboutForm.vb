@@ -9,7 +9,6 @@ Public Class AboutForm
 
     Private Sub AboutForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim MyClientHelper As ClientHelper
-        Dim U As New Utils
 
         lblCurrentVersion.Text = LocRM.GetString("strCurrentVersion") & " : " & Application.ProductVersion
         ' The caller sets ServerVersion before showing the form; if left empty, nothing follows

@@ -37,7 +37,7 @@ Public Class AccountHelper
         Dim charIndex As Integer
 
         randomString = ""
-        For charIndex = 0 To 32 - 1 + 0
+        For charIndex = 0 To 31
             rng.GetBytes(oneByte)
             randomString = randomString & chars(oneByte(0) Mod chars.Length)
         Next
@@ -97,7 +97,7 @@ Public Class AccountHelper
 
     Public Function LoginAccount(ByVal Username As String, ByVal pass As String) As Boolean
         Dim daemonHelper As New LorlevoDaemonHelper
-        Dim res As String = False
+        Dim res As Boolean = False
 
         Dim ret(-1) As String
 
@@ -131,7 +131,6 @@ Public Class AccountHelper
     End Structure
 
     Public Function GetAccountStatus(ByVal username As String) As AccountStatus
-        Dim MyUtils As New Utils
         Dim AcctStatus As New AccountStatus
         AcctStatus.status = ""
         AcctStatus.userId = ""

@@ -297,23 +297,21 @@ Public Class ControlPanel
             Case 1
                 myU.SaveLanguage("fr")
         End Select
-        Dim myU2 As New Utils
-
         If radioUseDefault.Checked = True Then
             ' Default and RadioButton1 modes both clear the stored proxy address, so switching
             ' back to custom starts from empty fields.
-            myU2.SaveProxy("", "", False)
-            myU2.SaveLorlevoClientProxyConf(1)
+            myU.SaveProxy("", "", False)
+            myU.SaveLorlevoClientProxyConf(1)
         ElseIf radioUseCustomProxy.Checked = True Then
             If CheckProxyNeedAuth.Checked = True Then
-                myU2.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, True)
+                myU.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, True)
             Else
-                myU2.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, False)
+                myU.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, False)
             End If
-            myU2.SaveLorlevoClientProxyConf(3)
+            myU.SaveLorlevoClientProxyConf(3)
         ElseIf RadioButton1.Checked = True Then
-            myU2.SaveLorlevoClientProxyConf(2)
-            myU2.SaveProxy("", "", False)
+            myU.SaveLorlevoClientProxyConf(2)
+            myU.SaveProxy("", "", False)
         End If
         ' The form is hidden before Restart. Any exception from Restart is swallowed, so the
         ' window then stays hidden.
@@ -396,21 +394,19 @@ Public Class ControlPanel
                 myU.SaveLanguage("fr")
         End Select
 
-        Dim myU2 As New Utils
-
         If radioUseDefault.Checked = True Then
-            myU2.SaveProxy("", "", False)
-            myU2.SaveLorlevoClientProxyConf(1)
+            myU.SaveProxy("", "", False)
+            myU.SaveLorlevoClientProxyConf(1)
         ElseIf radioUseCustomProxy.Checked = True Then
             If CheckProxyNeedAuth.Checked = True Then
-                myU2.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, True)
+                myU.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, True)
             Else
-                myU2.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, False)
+                myU.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, False)
             End If
-            myU2.SaveLorlevoClientProxyConf(3)
+            myU.SaveLorlevoClientProxyConf(3)
         ElseIf RadioButton1.Checked = True Then
-            myU2.SaveLorlevoClientProxyConf(2)
-            myU2.SaveProxy("", "", False)
+            myU.SaveLorlevoClientProxyConf(2)
+            myU.SaveProxy("", "", False)
         End If
     End Sub
 
@@ -514,7 +510,7 @@ Public Class ControlPanel
     Private Sub startRecovery()
         Dim RecoveryHelper As RecoveryHelper
         RecoveryHelper = New RecoveryHelper
-        resp = CStr(RecoveryHelper.RecoveryUsername(ReadRecovery()))
+        resp = RecoveryHelper.RecoveryUsername(ReadRecovery())
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

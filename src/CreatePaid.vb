@@ -22,10 +22,8 @@ Public Class CreatePaid
     Public Function checkAlphaNumeric(ByVal strInputText As String) As Boolean
         Dim intLoop As Integer
         Dim strText As String
-        Dim strTextVal As String
         For intLoop = 1 To Len(strInputText)
             strText = Mid(strInputText, intLoop, 1)
-            strTextVal = Mid(strInputText, intLoop + 1, Len(strInputText))
             ' Each character must be an ASCII letter or a single digit ("#"); the first other
             ' character fails the whole string.
             If strText Like "[A-Z]" Or strText Like "[a-z]" Or strText Like "#" Then

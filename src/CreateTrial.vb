@@ -26,10 +26,8 @@ Public Class CreateTrial
     Function checkAlphaNumeric(ByVal strInputText As String) As Boolean
         Dim i As Integer
         Dim strCurrentChar As String
-        Dim strNextChar As String
         For i = 1 To Len(strInputText)
             strCurrentChar = Mid(strInputText, i, 1)
-            strNextChar = Mid(strInputText, i + 1, Len(strInputText))
             If strCurrentChar Like "[A-Z]" Or _
             strCurrentChar Like "[a-z]" Or _
             strCurrentChar Like "#" Then

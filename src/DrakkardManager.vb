@@ -98,7 +98,6 @@ Public Class DrakkardManager
     Public Function getNodeArray() As ArrayList
         Dim NodeArray As New ArrayList
         Dim DaemonConnector As New LorlevoDaemonHelper
-        Dim resultat As String = "NODATA"
         Dim Keepdata(-1) As String
         ' On any failure the result is an empty list.
         If DaemonConnector.connexion Then
@@ -108,10 +107,7 @@ Public Class DrakkardManager
                     NodeArray.Add(Keepdata(i))
                 Next
             Catch ex As Exception
-                resultat = "NODATA"
             End Try
-        Else
-            resultat = "NODATA"
         End If
         DaemonConnector.deconnexion()
         Return NodeArray

@@ -17,7 +17,7 @@ Public Class LorlevoDaemonHelper
 
     Private LorlevoStrings As New System.Resources.ResourceManager("Lorlevo.GlobalStrings", GetType(Main).Assembly)
     Private HOST As String = LorlevoStrings.GetString("SRVDrkDaemonIP")
-    Private PORT As Integer = 3000
+    Private PORT As Integer = LorlevoStrings.GetString("SRVDrkDaemonPort")
 
     ''' <summary>
     ''' Client version

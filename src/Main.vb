@@ -338,12 +338,9 @@ Public Class Main
 
         Try
 
-            Dim TimeOut As Integer = MyUtilsInstance.ReadLorlevoClientConf()
             NewProfile = False
-            Dim MyUtils As New Utils
             Dim j As Integer = 0
             Dim IsConnected As Boolean = False
-            Dim IsFinished As Boolean = False
             'CheckConnectivity
             If (MyUtilsInstance.CheckConnect()) Then
 
@@ -353,8 +350,7 @@ Public Class Main
                                MyNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
                                MyNotifyIcon.ShowBalloonTip(1000)
                            End Sub)
-                Dim osVersion As String = System.Environment.OSVersion.Platform.ToString()
-                If MyUtils.wmiNetAdapterInfo() = True Then
+                If MyUtilsInstance.wmiNetAdapterInfo() = True Then
                     Threading.Thread.Sleep(1000)
                 Else
                     UpdateTray(Sub()
@@ -384,7 +380,7 @@ Public Class Main
 
                     ' Polls every second until WMI reports the adapter, or until the installer
                     ' has ended without one (it failed), when the launch goes on and fails.
-                    While MyUtils.wmiNetAdapterInfo() = False And Not MyProcessDriver.HasExited
+                    While MyUtilsInstance.wmiNetAdapterInfo() = False And Not MyProcessDriver.HasExited
                         Threading.Thread.Sleep(1000)
                     End While
                 End If
@@ -715,7 +711,6 @@ Public Class Main
             AccountType = LocRM.GetString("strPaid")
         End If
         Activation = ""
-        MyCurrentAccountStatus = MyUtils.ReadAccountStatus()
         ' Only "1" counts as active. Any other value also hides the start item.
         If MyCurrentAccountStatus.activated = "1" Then
             ValToolStripMenuItem.ForeColor = Color.Green

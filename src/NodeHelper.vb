@@ -67,8 +67,6 @@ Public Class NodeHelper
 
         Dim MyConfig As NodeConfig = GetNodeConfig(NodeName)
 
-        Dim myu As Utils = New Utils
-
         Dim proxy As Utils.ProxyConf
 
         ' Callers must check for "NODATA"; otherwise they get the node name, which names the
@@ -101,30 +99,19 @@ Public Class NodeHelper
         profile.WriteLine("persist-key")
         profile.WriteLine("persist-tun")
 
-        Dim tmphack As String
-
-        Dim tmpport As String
-
-
         ' The proxy line is written only for client profile type 3.
-        If myu.ReadLorlevoClientConf = 3 Then
+        If MyUtils.ReadLorlevoClientConf = 3 Then
 
-            proxy = myu.ReadProxyConfProxy()
+            proxy = MyUtils.ReadProxyConfProxy()
 
-            tmphack = proxy.ProxyAdress
-
-            proxy = myu.ReadProxyConfProxy()
-
-            tmpport = proxy.ProxyPort
-
-            profile.WriteLine("http-proxy " & tmphack & " " & tmpport)
+            profile.WriteLine("http-proxy " & proxy.ProxyAdress & " " & proxy.ProxyPort)
 
         End If
 
         profile.WriteLine("ca " & "./Drakkards/" & MyConfig.name & "/ca.crt")
         ' For example, node "fr1" and id 42 give "./Drakkards/fr1/Drk_42_fr1.crt".
-        profile.WriteLine("cert " & "./Drakkards/" & MyConfig.name & "/Drk_" & (myu.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".crt")
-        profile.WriteLine("key " & "./Drakkards/" & MyConfig.name & "/Drk_" & (myu.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".key")
+        profile.WriteLine("cert " & "./Drakkards/" & MyConfig.name & "/Drk_" & (MyUtils.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".crt")
+        profile.WriteLine("key " & "./Drakkards/" & MyConfig.name & "/Drk_" & (MyUtils.ReadAccountStatus().drakkid) & "_" & MyConfig.name & ".key")
         profile.WriteLine("ns-cert-type " & MyConfig.nscerttype)
         ' Key direction 1 is the client side of tls-auth.
         profile.WriteLine("tls-auth " & "./Drakkards/" & MyConfig.name & "/ta.key 1")
@@ -162,8 +149,6 @@ Public Class NodeHelper
         'Envoie Requete 57 : Renvoie la config de cercaine node
 
         Dim reponseNode() As String
-
-        Dim errorchain As String = "NODATA"
 
         reponseNode = New String(-1) {}
 

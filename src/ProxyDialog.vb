@@ -33,7 +33,6 @@ Public Class ProxyDialog
 
     Private Sub BtnValidProxyForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnValidProxyForm.Click
         Dim conf As New Utils
-        Dim bNeedAuth As Boolean
         ' The mode codes saved here must match the ones ProxyDialog_Load reads: 1 default, 2
         ' RadioButton1, 3 custom. If no option is checked, nothing is saved but the dialog still
         ' closes.
@@ -43,8 +42,7 @@ Public Class ProxyDialog
 
         ElseIf Me.radioUseCustomProxy.Checked = True Then
             If Me.CheckProxyNeedAuth.Checked = True Then
-                bNeedAuth = True
-                conf.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, bNeedAuth)
+                conf.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, True)
             Else
                 conf.SaveProxy(txtProxyAdress.Text, txtProxyPort.Text, False)
             End If

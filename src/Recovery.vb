@@ -98,7 +98,7 @@ Public Class Recovery
 
     Function ReadRecovery() As String
         Dim rd As New RecoveryHelper
-        ReadRecovery = rd.ReadDrakFile(Application.StartupPath & "\DATA\App\" & "bin\recovery.drak")
+        ReadRecovery = rd.ReadDrakFile(Application.StartupPath & "\DATA\App\bin\recovery.drak")
     End Function
 
     Private Sub txtFileDiag_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFileDiag.Click

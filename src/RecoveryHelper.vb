@@ -62,9 +62,6 @@ Public Class RecoveryHelper
 
     Protected Sub BuildDrakFile(ByVal path As String)
 
-        Dim MyUtils As Utils = New Utils()
-
-        Dim passarray As New ArrayList()
         Dim writeFile As New ArrayList()
 
         Dim drakkid As String = ""

@@ -64,13 +64,12 @@ Public Class Utils
 
         'check basic connection to internet
 
-        Dim utilssss As New Utils
         Dim theProxyType As Integer
         Dim theReturn As Boolean
 
         Dim reponse As String = ""
 
-        theProxyType = utilssss.ReadLorlevoClientConf()
+        theProxyType = ReadLorlevoClientConf()
 
         theReturn = False
 
@@ -89,9 +88,6 @@ Public Class Utils
                 Return False
             End Try
         ElseIf theProxyType = 3 Then
-
-            Dim myReq As HttpWebRequest = CType(WebRequest.Create("http://www.microsoft.com"), HttpWebRequest)
-            Dim myUri As New Uri("http://www.microsoft.com")
 
             Try
                 Dim total As String = ReadProxyConfProxy.ProxyAdress + ":" + ReadProxyConfProxy.ProxyPort
@@ -122,7 +118,6 @@ Public Class Utils
             End Try
 
         ElseIf theProxyType = 2 Then
-            Dim myReq As HttpWebRequest = CType(WebRequest.Create("http://www.microsoft.com"), HttpWebRequest)
             Dim myUri As New Uri("http://www.microsoft.com")
             If WebRequest.GetSystemWebProxy.GetProxy(myUri).Host <> "www.microsoft.com" Then
                 Try
@@ -291,7 +286,6 @@ Public Class Utils
         Dim objReader As System.IO.StreamReader
         Dim myConfFile As String
         Dim ConnecType As Integer = 0
-        Dim returnmyStruct As New ProxyConf
 
         myConfFile = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
 
@@ -1049,7 +1043,6 @@ Public Class Utils
         Dim ArrayBef As New ArrayList
         Dim arrayAfter As New ArrayList
         Dim myConfFile As String = Application.StartupPath & "\DATA\App\bin\Lorlevo_client.conf"
-        Dim utilss As New Utils
 
         If System.IO.File.Exists(myConfFile) = True Then
 
@@ -1099,7 +1092,6 @@ Public Class Utils
 
         Dim temp1 As String = ""
         Dim val As Boolean = False
-        Dim utilsss As New Utils
         Dim objReader As System.IO.StreamReader
         Dim myConfFile As String
 
@@ -1113,7 +1105,7 @@ Public Class Utils
             If line.StartsWith("drakkardcomplete") Then
                 temp1 = line
                 temp1 = temp1.Replace("drakkardcomplete ", "")
-                If temp1 = utilsss.ReadAccountStatus.drakkid Then
+                If temp1 = ReadAccountStatus.drakkid Then
                     val = True
                 Else
                     val = False
@@ -1128,9 +1120,8 @@ Public Class Utils
             If drakkardsDir.GetDirectories().Length < 3 Then
                 val = False
             End If
-            For Each protocollDir As DirectoryInfo In drakkardsDir.GetDirectories
-                Dim theProtocolDir As New DirectoryInfo(Application.StartupPath & "\DATA\App\bin\Drakkards\" & protocollDir.Name)
-                If theProtocolDir.GetFiles.Length < 4 Then
+            For Each protocolDir As DirectoryInfo In drakkardsDir.GetDirectories
+                If protocolDir.GetFiles.Length < 4 Then
                     val = False
                 End If
             Next
