@@ -256,6 +256,9 @@ Public Class ControlPanel
         lblCurrentVersion.Text = LocRM.GetString("strCurrentVersion") & " : " & Application.ProductVersion
         LblServerVersion.Text = LocRM.GetString("strAvailVersion") & " : " & Main.ServerVersion
 
+        ' On Mono a browser is loaded by its first navigation, and one still unloaded when another
+        ' window's browser closes never loads: its page is opened now, though its tab is not shown.
+        WebBrowser1.Navigate("about:blank")
         WebBrowser1.DocumentText = LocRM.GetString("strDisclaimer")
 
         Dim MyClientHelper As ClientHelper

@@ -89,18 +89,26 @@ Public Class SettingsWindowsTests
         Assert.Equal(New Utils().GetVersionValue(), main.ServerVersion)
         Assert.True(Field(main, "MiseÀJourToolStripMenuItem").Available)
 
+        ' The Control Panel's about tab shows the available version too, and its copy button
+        ' copies the software reference; Cancel hides the panel.
+        Handle(main, "MyNotifyIcon_DoubleClick")
+        Dim panel = DefaultForm("ControlPanel")
+        Assert.EndsWith(" : " & main.ServerVersion, Field(panel, "LblServerVersion").Text)
+        Handle(panel, "btnCopy_Click")
+        Assert.Equal(Field(panel, "UniqueID").Text, Windows.Forms.Clipboard.GetText())
+        Handle(panel, "btnCancel_Click")
+
         ' About shows the current and the available version.
         Handle(main, "AboutLorlevoToolStripMenuItem_Click")
         Dim about = DefaultForm("AboutForm")
         Assert.True(about.Visible)
         Assert.EndsWith(" : " & main.ServerVersion, Field(about, "LblServerVersion").Text)
         Assert.EndsWith(" : " & Windows.Forms.Application.ProductVersion, Field(about, "lblCurrentVersion").Text)
-        ' So does the Control Panel's about tab, whose copy button copies the software reference.
-        Dim panel = New ControlPanel()
-        panel.Show()
-        Assert.EndsWith(" : " & main.ServerVersion, Field(panel, "LblServerVersion").Text)
-        Handle(panel, "btnCopy_Click")
-        Assert.Equal(Field(panel, "UniqueID").Text, Windows.Forms.Clipboard.GetText())
-        panel.Close()
+        ' Once About is closed, a message box still opens while the hidden panel is disabled.
+        Handle(about, "btnOk_Click")
+        Handle(main, "ProxyToolStripMenuItem1_Click")
+        Dim proxy = DefaultForm("ProxyDialog")
+        Field(proxy, "radioUseCustomProxy").Checked = True
+        Assert.Equal({Text("strNotSupp")}, AnswerMessageBoxes(Sub() Field(proxy, "CheckProxyNeedAuth").Checked = True))
     End Sub
 End Class
