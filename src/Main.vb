@@ -793,6 +793,14 @@ Public Class Main
 
     End Sub
     Sub QuitterToolStripMenuItem_Click() Handles QuitterToolStripMenuItem.Click
+        ' On Mono, Exit's quit message would end only the loop of a dialog still open: the dialogs
+        ' are closed, and Quit comes again once the first, which holds the others, has left its loop.
+        Dim dialogs = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToArray()
+        If dialogs.Length > 0 Then
+            AddHandler dialogs(0).HandleDestroyed, Sub() QuitterToolStripMenuItem_Click()
+            Array.ForEach(dialogs, Sub(f) f.Close())
+            Return
+        End If
         'Kill Process List (OpenVPN and Browser)
         Try
             ' One shared Try. If the first Abort throws, the remaining ones are skipped.

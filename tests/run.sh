@@ -12,7 +12,8 @@ trap 'ip netns pids $ns | xargs -r kill -9; ip netns del $ns' EXIT
 cd "$out"
 rm -f results.xml
 # Mono's WinForms may still fail in a tray icon's finalizer as the runner exits, after the results
-# are written: the results file, not the runner's exit code, says whether the tests passed.
+# are written: the results file, not the runner's exit code, says whether the tests passed. A
+# program that a failed test leaves running keeps the runner from ending: it is stopped after 10 min.
 PATH="$stubs:$PATH" MONO_IOMAP=all LORLEVO_STUB_LOG_DIR="$out/DATA" ip netns exec $ns \
-  xvfb-run -a mono xunit.console.exe Lorlevo.Tests.dll -parallel none -noappdomain -xml results.xml || true
+  timeout -s KILL 600 xvfb-run -a mono xunit.console.exe Lorlevo.Tests.dll -parallel none -noappdomain -xml results.xml || true
 grep -q '<assembly [^>]* failed="0" [^>]*errors="0"' results.xml

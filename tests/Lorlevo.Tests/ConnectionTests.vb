@@ -22,13 +22,6 @@ Public Class ConnectionTests
         Return If(IO.File.Exists(file), IO.File.ReadAllText(file), "")
     End Function
 
-    Private Shared Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer)
-        Dim clock = Diagnostics.Stopwatch.StartNew()
-        While Not condition() AndAlso clock.Elapsed.TotalSeconds < seconds
-            Threading.Thread.Sleep(200)
-        End While
-    End Sub
-
     ''' <summary>A new account, logged in through Main with automatic connection on.</summary>
     Private Function ConnectedMain() As Main
         Call New Utils().SaveAutoConnect(True)

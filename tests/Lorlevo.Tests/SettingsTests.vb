@@ -106,4 +106,29 @@ Public Class SettingsTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub QuitWhileAMessageBoxIsOpenEndsTheProgram()
+        ResetSettings("draklanguage en")
+        ' The program's own start, as mono Lorlevo.exe runs it, on a thread of its own.
+        Dim program As New Threading.Thread(Sub() GetType(Utils).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})) With {.IsBackground = True}
+        program.Start()
+        ' A form that the program's thread shows.
+        Dim shown = Function(name As String) Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().FirstOrDefault(Function(f) f.GetType().Name = name AndAlso f.Visible AndAlso f.InvokeRequired)
+        Dim main As Main = Nothing
+        WaitFor(Function()
+                    main = Windows.Forms.Application.OpenForms.OfType(Of Main)().FirstOrDefault()
+                    Return main IsNot Nothing AndAlso main.InvokeRequired
+                End Function, 20)
+        ' The tray's Proxy window shows its message box when its authentication box is ticked.
+        main.Invoke(Sub() Handle(main, "ProxyToolStripMenuItem1_Click"))
+        Dim proxy = shown("ProxyDialog")
+        proxy.BeginInvoke(Sub() Field(proxy, "CheckProxyNeedAuth").Checked = True)
+        WaitFor(Function() shown("MessageBoxForm") IsNot Nothing, 20)
+        Assert.Equal(Text("strNotSupp"), Field(shown("MessageBoxForm"), "msgbox_text"))
+
+        ' Quit from the tray while the message box is open ends the program.
+        main.BeginInvoke(New Windows.Forms.MethodInvoker(AddressOf main.QuitterToolStripMenuItem_Click))
+        Assert.True(program.Join(20000))
+    End Sub
+
 End Class

@@ -68,6 +68,14 @@ Public Module TestEnv
         Return forms.GetType().GetProperty(name).GetValue(forms)
     End Function
 
+    ''' <summary>Waits until the condition holds, for at most some seconds.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal seconds As Integer)
+        Dim clock = Diagnostics.Stopwatch.StartNew()
+        While Not condition() AndAlso clock.Elapsed.TotalSeconds < seconds
+            Threading.Thread.Sleep(200)
+        End While
+    End Sub
+
     ''' <summary>A text of the program's string table in the current UI culture.</summary>
     Public Function Text(ByVal key As String) As String
         Return New Resources.ResourceManager("Lorlevo.WinFormStrings", GetType(Utils).Assembly).GetString(key)
